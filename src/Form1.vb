@@ -107,6 +107,78 @@ Public Class Form1
     End Sub
 
     ''' <summary>
+    ''' A plain series: every line of the file is one value, read with comma decimals. The caller
+    ''' draws the chart and builds the grid.
+    ''' </summary>
+    Private Sub TworzTabele(plik As String)
+        WyczyscDane()
+        For Each linia As String In System.IO.File.ReadLines(plik)
+            dane.Add(linia)
+        Next
+        UstawZakres()
+    End Sub
+
+    ''' <summary>
+    ''' Quotes as a trading terminal exports them, one bar a line. The caller draws the chart and
+    ''' builds the grid.
+    ''' </summary>
+    Private Sub TworzTabele_MT4(plik As String)
+        WczytajNotowania(System.IO.File.ReadLines(plik))
+    End Sub
+
+    ''' <summary>
+    ''' Quote text dropped or pasted on the grid. The last element is what follows the final line
+    ''' break, as in the plain branches beside the callers.
+    ''' </summary>
+    Private Sub TworzTabele_MT42(words As String())
+        WczytajNotowania(words.Take(words.Length - 1))
+        TrackBar2.Value = 0
+        TrackBar1.Value = 0
+        tworz_wykres(0, 0)
+        DataGridView1.Rows.Clear()
+        DataGridView1.Columns.Clear()
+        generujTabele()
+    End Sub
+
+    ''' <summary>
+    ''' Each bar is "date,time,open,high,low,close,volume" with a '.' decimal point, e.g.
+    ''' 2024.01.02,00:00,1.1000,1.1050,1.0950,1.1020,1200. yt is the close.
+    ''' </summary>
+    Private Sub WczytajNotowania(linie As IEnumerable(Of String))
+        WyczyscDane()
+        For Each linia As String In linie
+            Dim pola As String() = linia.Split(","c)
+            ListaDat.Add(pola(0) & " " & pola(1))
+            open1.Add(Val(pola(2)))
+            hight1.Add(Val(pola(3)))
+            low1.Add(Val(pola(4)))
+            close1.Add(Val(pola(5)))
+            dane.Add(Val(pola(5)))
+        Next
+        CheckBox1.Visible = True
+        UstawZakres()
+    End Sub
+
+    ''' <summary>
+    ''' Every load starts from empty lists, so a load that failed half-way leaves nothing behind.
+    ''' A plain series keeps the quote lists empty, as tworz_wykres expects.
+    ''' </summary>
+    Private Sub WyczyscDane()
+        dane.Clear()
+        ListaDat.Clear()
+        open1.Clear()
+        hight1.Clear()
+        low1.Clear()
+        close1.Clear()
+    End Sub
+
+    Private Sub UstawZakres()
+        TrackBar1.Maximum = dane.Count - 2
+        TrackBar2.Maximum = dane.Count - 2
+        GroupBox1.Enabled = dane.Count > 1
+    End Sub
+
+    ''' <summary>
     ''' wartosc points are hidden at the start and wartosc2 at the end, and indices wartosc to
     ''' dane.Count-1-wartosc2 are drawn. dane must hold more than wartosc values. The Y axis spans
     ''' the visible yt values, widened by the quote series and by every checked average column.
