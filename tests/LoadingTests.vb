@@ -1,4 +1,11 @@
+Imports System.IO
+
+''' <summary>J2 to J5: loading, dropping, pasting and copying a series.</summary>
 Public Class LoadingTests
+    Private Shared ReadOnly Quotes As String() = {
+        "2024.01.02,00:00,1.1000,1.1050,1.0950,1.1020,1200",
+        "2024.01.03,00:00,1.1020,1.1100,1.1000,1.1080,900",
+        "2024.01.04,00:00,1.1080,1.1090,1.0990,1.1010,1100"}
 
     <Fact>
     Sub PlainFileIsLoadedAndASecondReplacesIt()
@@ -15,6 +22,72 @@ Public Class LoadingTests
                 Assert.Equal({7.0, 8, 9}, main.dane)
                 Assert.Equal({7.0, 8, 9}, Column(main.DataGridView1, 1))
                 Assert.Equal(1, main.TrackBar2.Maximum)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub QuoteFileChartsCandlesThatCanBeHidden()
+        Run(Sub(main)
+                Load(main, Quotes)
+                Assert.Equal({1.102, 1.108, 1.101}, main.dane)
+                Assert.Equal({1.102, 1.108, 1.101}, Column(main.DataGridView1, 1))
+                Dim candles = main.Wykres.Series(1).Points
+                Assert.Equal(3, candles.Count)
+                Assert.Equal({1.105, 1.095, 1.1, 1.102}, candles(0).YValues)
+                Assert.True(main.CheckBox1.Visible)
+
+                main.CheckBox1.Checked = True
+                Assert.Empty(main.Wykres.Series(1).Points)
+                Assert.Equal(3, main.Wykres.Series(0).Points.Count)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub QuoteTextAndPlainFileCanBeDroppedOnTheGrid()
+        Run(Sub(main)
+                Dim text As New DataObject(DataFormats.Text, String.Join(Environment.NewLine, Quotes) & Environment.NewLine)
+                Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(text, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                Assert.Equal({1.102, 1.108, 1.101}, Column(main.DataGridView1, 1))
+                Assert.Equal(4, main.Wykres.Series(1).Points(0).YValues.Length)
+                Assert.True(main.GroupBox1.Enabled)
+
+                Dim file As New DataObject(DataFormats.FileDrop, {DataFile("5", "6,5", "8")})
+                Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(file, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                Assert.Equal({5, 6.5, 8}, main.dane)
+                Assert.Equal({5, 6.5, 8}, Column(main.DataGridView1, 1))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub ValuesArePastedAndTheSelectionCopied()
+        Run(Sub(main)
+                Clipboard.SetText("3" & Environment.NewLine & "4,5" & Environment.NewLine & "6" & Environment.NewLine)
+                Dim rightClick As New MouseEventArgs(MouseButtons.Right, 1, 20, 20, 0)
+                Raise(main.DataGridView1, "OnMouseUp", rightClick)
+                Dim prompts = Answering(AddressOf MenuItem("Wklej").PerformClick, "")
+                Assert.Single(prompts)
+                Assert.Equal({3, 4.5, 6}, main.dane)
+                Assert.Equal({3, 4.5, 6}, Column(main.DataGridView1, 1))
+
+                main.DataGridView1.ClearSelection()
+                main.DataGridView1.Rows(1).Cells(1).Selected = True
+                Clipboard.SetText("nothing")
+                Raise(main.DataGridView1, "OnMouseUp", rightClick)
+                MenuItem("Kopiuj").PerformClick()
+                Assert.Equal("4,5", Clipboard.GetText().Trim())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub FileWithTextIsNotShownAndTheNextLoadsAlone()
+        Run(Sub(main)
+                Load(main, "1", "dwa", "3")
+                Assert.Equal(0, main.DataGridView1.Rows.Count)
+                Assert.False(main.GroupBox1.Enabled)
+
+                Load(main, "4", "5")
+                Assert.Equal({4.0, 5}, main.dane)
+                Assert.Equal({4.0, 5}, Column(main.DataGridView1, 1))
             End Sub)
     End Sub
 

@@ -120,6 +120,17 @@ Friend Module Ui
         Answering(AddressOf main.WczytajDane.PerformClick, DataFile(lines))
     End Sub
 
+    ''' <summary>Raises an event of a control through its protected On... method, as the user's action would.</summary>
+    Sub Raise(control As Control, method As String, args As EventArgs)
+        control.GetType().GetMethod(method, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, {args})
+    End Sub
+
+    ''' <summary>The item of the context menu that is open now (Mono keeps its tool strips in a list).</summary>
+    Function MenuItem(text As String) As ToolStripItem
+        Dim all = CType(GetType(ToolStripManager).GetField("toolstrips", BindingFlags.Static Or BindingFlags.NonPublic).GetValue(Nothing), List(Of WeakReference))
+        Return all.Select(Function(w) TryCast(w.Target, ContextMenuStrip)).Last(Function(m) m IsNot Nothing AndAlso m.Visible).Items.Cast(Of ToolStripItem)().Single(Function(i) i.Text = text)
+    End Function
+
     ''' <summary>The values of one grid column, as numbers; an empty cell gives NaN.</summary>
     Function Column(grid As DataGridView, index As Integer) As Double()
         Return grid.Rows.Cast(Of DataGridViewRow)().Select(
