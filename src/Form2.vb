@@ -478,6 +478,15 @@ Public Class Form2
             For i As Integer = 1 To k
                 DataGridView1.Rows(i - 1).Cells(1).Value = (NumericUpDown1.Value ^ i) / sumaDoLiczenia
             Next
+        ElseIf ComboBox1.SelectedIndex = 3 Then
+            Dim sumaDoLiczenia As Double = 0
+            ' Weights (1 / (k + 1 - i)) / (1 + 1/2 + … + 1/k); for k = 3: 2/11, 3/11, 6/11.
+            For i As Integer = 1 To k
+                sumaDoLiczenia += 1 / i
+            Next
+            For i As Integer = 1 To k
+                DataGridView1.Rows(i - 1).Cells(1).Value = (1 / (k + 1 - i)) / sumaDoLiczenia
+            Next
         End If
         For i As Integer = 0 To DataGridView1.RowCount - 1
             If Trim(DataGridView1.Rows.Item(i).Cells(1).Value) <> "" Then
