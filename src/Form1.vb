@@ -172,6 +172,9 @@ Public Class Form1
         close1.Clear()
     End Sub
 
+    ''' <summary>
+    ''' The track bars may hide all but two points, and averages and transforms need two values.
+    ''' </summary>
     Private Sub UstawZakres()
         TrackBar1.Maximum = dane.Count - 2
         TrackBar2.Maximum = dane.Count - 2
