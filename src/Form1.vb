@@ -430,7 +430,13 @@ Public Class Form1
 
     Private Sub generujTabele()
         ' Setting ColumnCount to 2 keeps only t and yt. Rows are indexed from 0 as they are added,
-        ' so callers clear the rows first.
+        ' so callers clear the rows first. The averages and their header checkboxes go with their
+        ' columns, as in the transforms.
+        mojalista.Clear()
+        For i = 0 To listarectangli.Count - 1
+            listarectangli.Item(i).Dispose()
+        Next
+        listarectangli.Clear()
         DataGridView1.ColumnCount = 2
 
         DataGridView1.Columns(0).Name = "t"

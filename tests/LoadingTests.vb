@@ -17,11 +17,16 @@ Public Class LoadingTests
                 Assert.Equal({1.5, 2.5, 4, 3}, main.Wykres.Series(0).Points.Select(Function(p) p.YValues(0)))
                 Assert.True(main.GroupBox1.Enabled)
                 Assert.Equal(2, main.TrackBar1.Maximum)
+                Answering(AddressOf main.Button1.PerformClick, "2")
 
                 Load(main, "7", "8", "9")
                 Assert.Equal({7.0, 8, 9}, main.dane)
                 Assert.Equal({7.0, 8, 9}, Column(main.DataGridView1, 1))
+                Assert.Equal(2, main.DataGridView1.ColumnCount)
                 Assert.Equal(1, main.TrackBar2.Maximum)
+                Answering(AddressOf main.Button1.PerformClick, "2")
+                Assert.Equal({Double.NaN, Double.NaN, 7.5}, Column(main.DataGridView1, 2))
+                Assert.Equal(2, main.Wykres.Series.Count)
             End Sub)
     End Sub
 
