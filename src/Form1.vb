@@ -160,7 +160,7 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Every load starts from empty lists, so a load that failed half-way leaves nothing behind.
+    ''' Every load starts from empty lists, so a load that failed half-way leaves nothing for the next.
     ''' A plain series keeps the quote lists empty, as tworz_wykres expects.
     ''' </summary>
     Private Sub WyczyscDane()
