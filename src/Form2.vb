@@ -170,6 +170,7 @@ Public Class Form2
         ComboBox2.Enabled = False
         ComboBox3.Enabled = False
         Button4.Enabled = False
+        Button6.Enabled = False
 
     End Sub
 
@@ -210,7 +211,7 @@ Public Class Form2
             If Depth <= 1 Then                'dla Depth = 1
                 Dim wewnetrznewagi() As String = (Root & liba.ToString).Split(";")
 
-                Dim somaty As Double = 0
+                Dim somaty As Decimal = 0
                 Dim stolp As Boolean = False
                 For i As Integer = 0 To wewnetrznewagi.Count - 1
                     If Not stolp Then
@@ -233,8 +234,8 @@ Public Class Form2
                 Next
 
 
-                ' Only tuples whose weights add up to exactly 1 are kept; bufferList is what
-                ' BackgroundWorker2 scores.
+                ' Only tuples whose weights add up to exactly 1, summed as decimals, are kept;
+                ' bufferList is what BackgroundWorker2 scores.
                 If somaty = 1 Then
                     bufferList.Add(wewnetrznewagi)
                     Buffer.Add(Root & liba.ToString & "=" & somaty.ToString)
@@ -286,8 +287,8 @@ Public Class Form2
             End If
         Next
 
-        ' The first tuple scored seeds the best. Later ones replace it only if strictly lower, so
-        ' ties keep the earlier tuple.
+        ' The first tuple scored seeds the best. Later ones replace it only if strictly nearer zero,
+        ' so ties keep the earlier tuple; a signed mean error is judged by its size.
         If wspolczynnikiWagNajmniejsze.Count = 0 Then
             If rodzajpomiaru = 0 Then
                 najmniejsza = najmniejszaMPE / (mojedane.Count - k)
@@ -304,7 +305,7 @@ Public Class Form2
                 najmniejszaMPE2 = Math.Sqrt(najmniejszaMPE / (mojedane.Count - k))
             End If
 
-            If najmniejszaMPE2 < najmniejsza Then
+            If Math.Abs(najmniejszaMPE2) < Math.Abs(najmniejsza) Then
                 najmniejsza = najmniejszaMPE2
                 wspolczynnikiWagNajmniejsze = listaWagwewnetrznych
             End If
@@ -365,7 +366,7 @@ Public Class Form2
                 DataGridView3.Rows.Add()
                 DataGridView3.Rows.Item(DataGridView3.Rows.Count - 1).Cells(0).Value = wspolczynnikiWagNajmniejsze(i).ToString
                 DataGridView1.Rows.Add()
-                DataGridView1.Rows.Item(DataGridView1.Rows.Count - 1).Cells(0).Value = i.ToString()
+                DataGridView1.Rows.Item(DataGridView1.Rows.Count - 1).Cells(0).Value = (i + 1).ToString()
                 DataGridView1.Rows.Item(DataGridView1.Rows.Count - 1).Cells(1).Value = wspolczynnikiWagNajmniejsze(i).ToString
             Next
 
@@ -475,6 +476,7 @@ Public Class Form2
                 ' Weights p^i / Σ p^i; a negative p gives alternating signs.
                 sumaDoLiczenia += NumericUpDown1.Value ^ i
             Next
+            If sumaDoLiczenia = 0 Then Exit Sub
             For i As Integer = 1 To k
                 DataGridView1.Rows(i - 1).Cells(1).Value = (NumericUpDown1.Value ^ i) / sumaDoLiczenia
             Next
@@ -513,12 +515,13 @@ Public Class Form2
 
     ''' <summary>
     ''' Reversing moves the largest weight to the other end of the window, since weight 0 applies to
-    ''' the oldest point. Every cell must already hold a number.
+    ''' the oldest point. Nothing is reversed unless every cell holds a number.
     ''' </summary>
     Private Sub Button2_Click(sender As System.Object, e As System.EventArgs) Handles Button2.Click
         Dim lista As New List(Of Double)
         Dim listaOd As List(Of Double)
         For i As Integer = 0 To DataGridView1.Rows.Count - 1
+            If Not IsNumeric(DataGridView1.Rows(i).Cells(1).Value) Then Exit Sub
             lista.Add(DataGridView1.Rows(i).Cells(1).Value)
         Next
         listaOd = New List(Of Double)

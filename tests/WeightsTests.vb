@@ -40,6 +40,7 @@ Public Class WeightsTests
         Run(Sub(main)
                 Load(main, "10", "20", "30")
                 Dim weights = OpenWeights(main, "2")
+                weights.Button2.PerformClick()
                 Type(weights.DataGridView1, 0, "0,3")
                 Dim said = Answering(AddressOf weights.Button1.PerformClick)
                 Assert.Equal({"W wagach występują puste wartości."}, said)
@@ -105,6 +106,25 @@ Public Class WeightsTests
                 Assert.Equal({"Anulowano"}, said)
                 WaitFor(Function() weights.Button4.Enabled)
                 Assert.Empty(best())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub SearchByMeKeepsTheErrorNearestZeroOfEveryTupleSummingToOne()
+        Run(Sub(main)
+                Load(main, "6", "1", "5", "2", "4", "3")
+                Dim weights = OpenWeights(main, "3")
+                weights.TabControl1.SelectedIndex = 1
+                weights.Button4.PerformClick()
+                WaitFor(Function() weights.Button4.Enabled)
+                Assert.Equal(66, weights.DataGridView2.Rows.Count)
+                Assert.Equal({0.1, 0.7, 0.2}, Column(weights.DataGridView3, 0))
+                Assert.Equal(0.0, CDbl(weights.Label9.Text), 10)
+                Assert.Equal({1.0, 2, 3}, Column(weights.DataGridView1, 0))
+
+                weights.Button4.PerformClick()
+                Assert.False(weights.Button6.Enabled)
+                WaitFor(Function() weights.Button4.Enabled)
             End Sub)
     End Sub
 
