@@ -155,7 +155,8 @@ Public Class Form3
             'można dodać danych giełdowyhc że nie można czytać 
             Dim im_bis As Integer
 
-        If low1.Count > 0 Then
+        ' Form1's quotes match dane by index only while the data is untransformed, as in Form1.
+        If Form1.low1.Count > 0 And Form1.PoziomZroznicowania = -1 And Form1.innesposoby = -1 Then
             'można dodać danych czytelnych że nie trzeba czytać 
             For im_bis = Form1.dane.Count - NumericUpDown1.Value To Form1.dane.Count - 1
                 low1.Add(Form1.low1(im_bis))
@@ -678,7 +679,7 @@ Public Class Form3
 
 
                 'można dodać danych giełdowyhc że nie można czytać 
-                If low1.Count > 0 Then
+                If Form1.low1.Count > 0 And Form1.PoziomZroznicowania = -1 And Form1.innesposoby = -1 Then
                     'można dodać danych czytelnych że nie trzeba czytać 
                     For im As Integer = Form1.dane.Count - NumericUpDown1.Value To Form1.dane.Count - 1
                         low1.Add(Form1.low1(im))

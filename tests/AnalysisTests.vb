@@ -75,6 +75,22 @@ Public Class AnalysisTests
     End Sub
 
     <Fact>
+    Sub CandlesOfQuotesFollowTheLookBackWindow()
+        Run(Sub(main)
+                Load(main, Enumerable.Range(1, 8).Select(Function(i) $"2024.01.{i:00},00:00,{i}.5,{i + 1},{i - 1},{i}.2,100").ToArray())
+                Answering(AddressOf main.Button1.PerformClick, "2")
+                main.Button3.PerformClick()
+                Dim analysis = Analyse(main)
+                Assert.Equal(4, analysis.Wykres.Series(2).Points.Count)
+                Assert.Equal({6.0, 4, 5.5, 5.2}, analysis.Wykres.Series(2).Points(0).YValues)
+
+                analysis.NumericUpDown1.Value = 5
+                Assert.Equal(5, analysis.Wykres.Series(2).Points.Count)
+                Assert.Equal({5.0, 3, 4.5, 4.2}, analysis.Wykres.Series(2).Points(0).YValues)
+            End Sub)
+    End Sub
+
+    <Fact>
     Sub WithoutForecastsNothingIsAnalysed()
         Run(Sub(main)
                 Load(main, Series)
