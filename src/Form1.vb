@@ -101,7 +101,7 @@ Public Class Form1
             End With
 
         Catch ex As Exception
-
+            MsgBox("coś poszło nie tak: " & ex.ToString())
         End Try
 
     End Sub
@@ -393,7 +393,7 @@ Public Class Form1
 
     Private Sub prawy1_Click(sender As Object, e As EventArgs) Handles prawy1.Click
         If (TrackBar1.Value + TrackBar2.Value) < (dane.Count - 1) Then
-            If TrackBar1.Value = dane.Count - 1 Then
+            If TrackBar1.Value = TrackBar1.Maximum Then
             Else
                 TrackBar1.Value += 1
             End If
@@ -404,7 +404,7 @@ Public Class Form1
     Private Sub Lewy2_Click(sender As Object, e As EventArgs) Handles Lewy2.Click
         If (TrackBar1.Value + TrackBar2.Value) < (dane.Count - 1) Then
             ' Lewy2 hides one more point at the end, and prawy2 shows one more.
-            If TrackBar2.Value = dane.Count - 1 Then
+            If TrackBar2.Value = TrackBar2.Maximum Then
             Else
                 TrackBar2.Value += 1
             End If
@@ -458,9 +458,10 @@ Public Class Form1
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
         Dim Newstring As String = InputBox("Wprować wartość współczynnika stałej wygładzania (wartość musi być cyfrą ze zbioru liczb całkowitych)")
-        While (Not IsNumeric(Newstring))
+        ' Cancel leaves without an average; only a whole number of at least 1 is taken.
+        While Not (IsNumeric(Newstring) AndAlso CDbl(Newstring) >= 1 AndAlso CDbl(Newstring) = Fix(CDbl(Newstring)))
+            If Newstring = "" Then Exit Sub
             Newstring = InputBox("Wprować wartość współczynnika stałej wygładzania (wartość musi być cyfrą ze zbioru liczb całkowitych)")
-            If IsNumeric(Newstring) = True Then Exit While
         End While
 
         Dim intNewstring = CInt(Newstring)
@@ -685,11 +686,11 @@ Public Class Form1
                     TworzTabele_MT42(words)
                 Else
 
-                    ' The last element is skipped. After a trailing newline it is the empty
-                    ' remainder; without one it is the final value. Each line is converted to
+                    ' After a trailing newline the last element is the empty remainder, and is
+                    ' skipped; without one it is the final value. Each line is converted to
                     ' Double when added, so non-numeric text throws.
-                    For i As Integer = 0 To words.Length - 2
-                        dane.Add(words(i))
+                    For i As Integer = 0 To words.Length - 1
+                        If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
                     Next
 
                     TrackBar2.Value = 0
@@ -714,35 +715,39 @@ Public Class Form1
                 MsgBox("coś poszło nie tak: " & ex.ToString())
             End Try
         Else
-            'Else it is probably just text - so get the text.
-            Dim str As String = e.Data.GetData("Text").ToString()
+            Try
+                'Else it is probably just text - so get the text.
+                Dim str As String = e.Data.GetData("Text").ToString()
 
-            Dim words As String() = str.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
-            dane.Clear()
-            DataGridView1.Rows.Clear()
-            If words(0).Contains(":") Then
-                TworzTabele_MT42(words)
-            Else
-
-                For i As Integer = 0 To words.Length - 2
-                    dane.Add(words(i))
-                Next
-
-                TrackBar2.Value = 0
-                TrackBar1.Value = 0
-                tworz_wykres(0, 0)
-                TrackBar1.Maximum = dane.Count - 2
-                TrackBar2.Maximum = (dane.Count) - 2
+                Dim words As String() = str.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
+                dane.Clear()
                 DataGridView1.Rows.Clear()
-                DataGridView1.Columns.Clear()
-                generujTabele()
-                If dane.Count > 1 Then
-                    GroupBox1.Enabled = True
+                If words(0).Contains(":") Then
+                    TworzTabele_MT42(words)
                 Else
-                    GroupBox1.Enabled = False
-                End If
 
-            End If
+                    For i As Integer = 0 To words.Length - 1
+                        If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                    Next
+
+                    TrackBar2.Value = 0
+                    TrackBar1.Value = 0
+                    tworz_wykres(0, 0)
+                    TrackBar1.Maximum = dane.Count - 2
+                    TrackBar2.Maximum = (dane.Count) - 2
+                    DataGridView1.Rows.Clear()
+                    DataGridView1.Columns.Clear()
+                    generujTabele()
+                    If dane.Count > 1 Then
+                        GroupBox1.Enabled = True
+                    Else
+                        GroupBox1.Enabled = False
+                    End If
+
+                End If
+            Catch ex As Exception
+                MsgBox("coś poszło nie tak: " & ex.ToString())
+            End Try
 
         End If
 
@@ -789,41 +794,45 @@ Public Class Form1
                 Case Keys.V
 
                     If Clipboard.ContainsText Then
-                        Dim clipboardtext As String = Clipboard.GetText()
-                        Dim Newstring As String =
-                                InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
-                        Dim words As String()
-                        ' An empty answer splits on Environment.NewLine. Any other separator is
-                        ' the only split, so line breaks stay inside the pieces.
-                        If Newstring = "" Then
-                            words = clipboardtext.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
-                        Else
-                            words = clipboardtext.Split(New String() {Newstring}, StringSplitOptions.None)
-                        End If
-
-                        dane.Clear()
-                        DataGridView1.Rows.Clear()
-                        If words(0).Contains(":") Then
-                            TworzTabele_MT42(words)
-                        Else
-                            For i As Integer = 0 To words.Length - 2
-                                dane.Add(words(i))
-                            Next
-
-                            TrackBar2.Value = 0
-                            TrackBar1.Value = 0
-                            tworz_wykres(0, 0)
-                            TrackBar1.Maximum = dane.Count - 2
-                            TrackBar2.Maximum = dane.Count - 2
-                            DataGridView1.Rows.Clear()
-                            DataGridView1.Columns.Clear()
-                            generujTabele()
-                            If dane.Count > 1 Then
-                                GroupBox1.Enabled = True
+                        Try
+                            Dim clipboardtext As String = Clipboard.GetText()
+                            Dim Newstring As String =
+                                    InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
+                            Dim words As String()
+                            ' An empty answer splits on Environment.NewLine. Any other separator is
+                            ' the only split, so line breaks stay inside the pieces.
+                            If Newstring = "" Then
+                                words = clipboardtext.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
                             Else
-                                GroupBox1.Enabled = False
+                                words = clipboardtext.Split(New String() {Newstring}, StringSplitOptions.None)
                             End If
-                        End If
+
+                            dane.Clear()
+                            DataGridView1.Rows.Clear()
+                            If words(0).Contains(":") Then
+                                TworzTabele_MT42(words)
+                            Else
+                                For i As Integer = 0 To words.Length - 1
+                                    If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                                Next
+
+                                TrackBar2.Value = 0
+                                TrackBar1.Value = 0
+                                tworz_wykres(0, 0)
+                                TrackBar1.Maximum = dane.Count - 2
+                                TrackBar2.Maximum = dane.Count - 2
+                                DataGridView1.Rows.Clear()
+                                DataGridView1.Columns.Clear()
+                                generujTabele()
+                                If dane.Count > 1 Then
+                                    GroupBox1.Enabled = True
+                                Else
+                                    GroupBox1.Enabled = False
+                                End If
+                            End If
+                        Catch ex As Exception
+                            MsgBox("coś poszło nie tak: " & ex.ToString())
+                        End Try
 
 
                     End If
@@ -949,43 +958,47 @@ Public Class Form1
 
         If Menu = 1 Then
             If Clipboard.ContainsText Then
-                Dim clipboardtext As String = Clipboard.GetText()
-                Dim Newstring As String =
-                        InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
-                Dim words As String()
-                If Newstring = "" Then
-                    words = clipboardtext.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
-                Else
-                    words = clipboardtext.Split(New String() {Newstring}, StringSplitOptions.None)
-                End If
-
-                dane.Clear()
-                DataGridView1.Rows.Clear()
-                If words(0).Contains(":") Then
-                    TworzTabele_MT42(words)
-                Else
-
-
-                    For i As Integer = 0 To words.Length - 2
-                        dane.Add(words(i))
-                    Next
-
-                    TrackBar2.Value = 0
-                    TrackBar1.Value = 0
-                    tworz_wykres(0, 0)
-
-
-                    TrackBar1.Maximum = dane.Count - 2
-                    TrackBar2.Maximum = dane.Count - 2
-                    DataGridView1.Rows.Clear()
-                    DataGridView1.Columns.Clear()
-                    generujTabele()
-                    If dane.Count > 1 Then
-                        GroupBox1.Enabled = True
+                Try
+                    Dim clipboardtext As String = Clipboard.GetText()
+                    Dim Newstring As String =
+                            InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
+                    Dim words As String()
+                    If Newstring = "" Then
+                        words = clipboardtext.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
                     Else
-                        GroupBox1.Enabled = False
+                        words = clipboardtext.Split(New String() {Newstring}, StringSplitOptions.None)
                     End If
-                End If
+
+                    dane.Clear()
+                    DataGridView1.Rows.Clear()
+                    If words(0).Contains(":") Then
+                        TworzTabele_MT42(words)
+                    Else
+
+
+                        For i As Integer = 0 To words.Length - 1
+                            If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                        Next
+
+                        TrackBar2.Value = 0
+                        TrackBar1.Value = 0
+                        tworz_wykres(0, 0)
+
+
+                        TrackBar1.Maximum = dane.Count - 2
+                        TrackBar2.Maximum = dane.Count - 2
+                        DataGridView1.Rows.Clear()
+                        DataGridView1.Columns.Clear()
+                        generujTabele()
+                        If dane.Count > 1 Then
+                            GroupBox1.Enabled = True
+                        Else
+                            GroupBox1.Enabled = False
+                        End If
+                    End If
+                Catch ex As Exception
+                    MsgBox("coś poszło nie tak: " & ex.ToString())
+                End Try
             End If
         ElseIf Menu = 2 Then
 
@@ -1004,15 +1017,19 @@ Public Class Form1
     Private Sub Button7_Click(sender As Object, e As EventArgs) Handles Button7.Click
 
         Dim czyWinteger As Boolean = False
+        Dim poprzedniPoziom As Integer = PoziomZroznicowania
         Do
             Try
                 ' Assigning the InputBox text to an Integer throws on non-numeric or empty input,
-                ' which leaves the loop without differencing. Zero, negative values and values
-                ' above 10 ask again.
+                ' which leaves the loop without differencing and with the level as it was. Zero,
+                ' negative values, values above 10 and levels that leave fewer than two values
+                ' ask again.
                 PoziomZroznicowania = InputBox("Wprowadź poziom różnicowania.", "Poziom różnicowania")
                 If IsNumeric(PoziomZroznicowania) And PoziomZroznicowania > 0 Then
                     If PoziomZroznicowania > 10 Then
                         MsgBox("Maksymalny dostępny poziom różnicowania to 10.")
+                    ElseIf PoziomZroznicowania > dane.Count - 2 Then
+                        MsgBox("Za mało danych dla tego poziomu różnicowania.")
                     Else
                         czyWinteger = True
                         Exit Do
@@ -1024,6 +1041,7 @@ Public Class Form1
                 Exit Do
             End Try
         Loop
+        If Not czyWinteger Then PoziomZroznicowania = poprzedniPoziom
 
 
         If czyWinteger = True Then

@@ -16,6 +16,14 @@ Public Class Form1Tests
                 Assert.Equal({2.0, 3, 4}, main.Wykres.Series(0).Points.Select(Function(p) p.XValue))
                 main.prawy2.PerformClick()
                 Assert.Equal(0, main.TrackBar2.Value)
+
+                main.TrackBar1.Value = main.TrackBar1.Maximum
+                main.prawy1.PerformClick()
+                Assert.Equal(main.TrackBar1.Maximum, main.TrackBar1.Value)
+                main.TrackBar1.Value = 0
+                main.TrackBar2.Value = main.TrackBar2.Maximum
+                main.Lewy2.PerformClick()
+                Assert.Equal(main.TrackBar2.Maximum, main.TrackBar2.Value)
             End Sub)
     End Sub
 
@@ -23,7 +31,7 @@ Public Class Form1Tests
     Sub MovingAverageAddsAColumnAndALineItsCheckboxHides()
         Run(Sub(main)
                 Load(main, "2", "4", "6", "8", "10")
-                Dim prompts = Answering(AddressOf main.Button1.PerformClick, "", "3")
+                Dim prompts = Answering(AddressOf main.Button1.PerformClick, "trzy", "3")
                 Assert.Equal(2, prompts.Count)
                 Assert.Equal("i=3", main.DataGridView1.Columns(2).HeaderText)
                 Assert.Equal({Double.NaN, Double.NaN, Double.NaN, 4, 6}, Column(main.DataGridView1, 2))
@@ -50,6 +58,10 @@ Public Class Form1Tests
 
                 Dim said = Answering(AddressOf main.Button7.PerformClick, "11", "", "")
                 Assert.Contains("Maksymalny dostępny poziom różnicowania to 10.", said)
+                Assert.Equal({2.0, 2}, main.dane)
+
+                said = Answering(AddressOf main.Button7.PerformClick, "1", "")
+                Assert.Contains("Za mało danych dla tego poziomu różnicowania.", said)
                 Assert.Equal({2.0, 2}, main.dane)
             End Sub)
     End Sub

@@ -60,6 +60,13 @@ Public Class LoadingTests
                 Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(file, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                 Assert.Equal({5, 6.5, 8}, main.dane)
                 Assert.Equal({5, 6.5, 8}, Column(main.DataGridView1, 1))
+
+                Dim lastWithoutNewLine As New DataObject(DataFormats.Text, "1" & Environment.NewLine & "2")
+                Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(lastWithoutNewLine, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
+                Assert.Equal({1.0, 2}, main.dane)
+                Dim withText As New DataObject(DataFormats.Text, "1" & Environment.NewLine & "x" & Environment.NewLine)
+                Dim said = Answering(Sub() Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(withText, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)))
+                Assert.StartsWith("coś poszło nie tak", said.Single())
             End Sub)
     End Sub
 
@@ -80,6 +87,16 @@ Public Class LoadingTests
                 Raise(main.DataGridView1, "OnMouseUp", rightClick)
                 MenuItem("Kopiuj").PerformClick()
                 Assert.Equal("4,5", Clipboard.GetText().Trim())
+
+                Clipboard.SetText("7;8")
+                Raise(main.DataGridView1, "OnMouseUp", rightClick)
+                Answering(AddressOf MenuItem("Wklej").PerformClick, ";")
+                Assert.Equal({7.0, 8}, main.dane)
+
+                Clipboard.SetText("7;x")
+                Raise(main.DataGridView1, "OnMouseUp", rightClick)
+                Dim said = Answering(AddressOf MenuItem("Wklej").PerformClick, ";")
+                Assert.StartsWith("coś poszło nie tak", said(1))
             End Sub)
     End Sub
 
