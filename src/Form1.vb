@@ -127,11 +127,10 @@ Public Class Form1
     End Sub
 
     ''' <summary>
-    ''' Quote text dropped or pasted on the grid. The last element is what follows the final line
-    ''' break, as in the plain branches beside the callers.
+    ''' Quote text dropped or pasted on the grid.
     ''' </summary>
     Private Sub TworzTabele_MT42(words As String())
-        WczytajNotowania(words.Take(words.Length - 1))
+        WczytajNotowania(Linie(words))
         TrackBar2.Value = 0
         TrackBar1.Value = 0
         tworz_wykres(0, 0)
@@ -139,6 +138,14 @@ Public Class Form1
         DataGridView1.Columns.Clear()
         generujTabele()
     End Sub
+
+    ''' <summary>
+    ''' The lines of dropped or pasted text split at its line breaks. After a trailing line break
+    ''' the last element is the empty remainder, and is skipped; without one it is the final line.
+    ''' </summary>
+    Private Function Linie(words As String()) As IEnumerable(Of String)
+        Return words.Where(Function(w, i) i < words.Length - 1 Or w <> "")
+    End Function
 
     ''' <summary>
     ''' Each bar is "date,time,open,high,low,close,volume" with a '.' decimal point, e.g.
@@ -686,11 +693,9 @@ Public Class Form1
                     TworzTabele_MT42(words)
                 Else
 
-                    ' After a trailing newline the last element is the empty remainder, and is
-                    ' skipped; without one it is the final value. Each line is converted to
-                    ' Double when added, so non-numeric text throws.
-                    For i As Integer = 0 To words.Length - 1
-                        If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                    ' Each line is converted to Double when added, so non-numeric text throws.
+                    For Each linia As String In Linie(words)
+                        dane.Add(linia)
                     Next
 
                     TrackBar2.Value = 0
@@ -726,8 +731,8 @@ Public Class Form1
                     TworzTabele_MT42(words)
                 Else
 
-                    For i As Integer = 0 To words.Length - 1
-                        If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                    For Each linia As String In Linie(words)
+                        dane.Add(linia)
                     Next
 
                     TrackBar2.Value = 0
@@ -812,8 +817,8 @@ Public Class Form1
                             If words(0).Contains(":") Then
                                 TworzTabele_MT42(words)
                             Else
-                                For i As Integer = 0 To words.Length - 1
-                                    If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                                For Each linia As String In Linie(words)
+                                    dane.Add(linia)
                                 Next
 
                                 TrackBar2.Value = 0
@@ -976,8 +981,8 @@ Public Class Form1
                     Else
 
 
-                        For i As Integer = 0 To words.Length - 1
-                            If i < words.Length - 1 Or words(i) <> "" Then dane.Add(words(i))
+                        For Each linia As String In Linie(words)
+                            dane.Add(linia)
                         Next
 
                         TrackBar2.Value = 0

@@ -50,7 +50,7 @@ Public Class LoadingTests
     <Fact>
     Sub QuoteTextAndPlainFileCanBeDroppedOnTheGrid()
         Run(Sub(main)
-                Dim text As New DataObject(DataFormats.Text, String.Join(Environment.NewLine, Quotes) & Environment.NewLine)
+                Dim text As New DataObject(DataFormats.Text, String.Join(Environment.NewLine, Quotes))
                 Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(text, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
                 Assert.Equal({1.102, 1.108, 1.101}, Column(main.DataGridView1, 1))
                 Assert.Equal(4, main.Wykres.Series(1).Points(0).YValues.Length)
