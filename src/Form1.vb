@@ -1,5 +1,4 @@
 Imports System.Runtime.InteropServices
-Imports System.Windows.Forms.Form
 Imports System.Windows.Forms.DataVisualization.Charting
 ''' <summary>
 ''' Main window. It keeps the series in dane and shows it in DataGridView1 as t, yt and one column
@@ -9,7 +8,7 @@ Public Class Form1
     ''' <summary>
     ''' Stays True until the first file is loaded, which also enables the track bars.
     ''' </summary>
-    Private kontroler As Boolean = True
+    Private pierwszeWczytanie As Boolean = True
     Public dane As New List(Of Double)
     ''' <summary>
     ''' Item3 is the grid column the average was written to, and Item5 holds its weights. Button3
@@ -17,13 +16,13 @@ Public Class Form1
     ''' </summary>
     Public mojalista As New List(Of Tuple(Of Int32, Int32, Int32, String, List(Of Double)))
     Public listaWag As New List(Of Double)
-    Public listarectangli As New List(Of CheckBox)
+    Public listaCheckboxow As New List(Of CheckBox)
     Public listaPolozenia As New List(Of Int32)
     Dim ListaDat As New List(Of String)
     Public low1 As New List(Of Double)
     Public close1 As New List(Of Double)
     Public open1 As New List(Of Double)
-    Public hight1 As New List(Of Double)
+    Public high1 As New List(Of Double)
     ''' <summary>
     ''' Stays -1 until a level is entered in Button7. tworz_wykres and the averages treat any other
     ''' value as transformed data.
@@ -47,9 +46,9 @@ Public Class Form1
 
             With OpenFileDialog1
                 If .ShowDialog() = DialogResult.OK Then
-                    ' kontroler is True only before the first load. Later loads also reset the
+                    ' pierwszeWczytanie is True only before the first load. Later loads also reset the
                     ' track bars and rebuild the grid from scratch.
-                    If kontroler = False Then
+                    If pierwszeWczytanie = False Then
                         mojalista.Clear()
                         dane.Clear()
                         ' Only the first line is read, since the loop always exits after it. A
@@ -90,7 +89,7 @@ Public Class Form1
 
                         Next
                         tworz_wykres(0, 0)
-                        kontroler = False
+                        pierwszeWczytanie = False
                         TrackBar1.Enabled = True
                         TrackBar2.Enabled = True
                         generujTabele()
@@ -129,7 +128,7 @@ Public Class Form1
     ''' <summary>
     ''' Quote text dropped or pasted on the grid.
     ''' </summary>
-    Private Sub TworzTabele_MT42(words As String())
+    Private Sub TworzTabele_MT4ZTekstu(words As String())
         WczytajNotowania(Linie(words))
         TrackBar2.Value = 0
         TrackBar1.Value = 0
@@ -157,7 +156,7 @@ Public Class Form1
             Dim pola As String() = linia.Split(","c)
             ListaDat.Add(pola(0) & " " & pola(1))
             open1.Add(Val(pola(2)))
-            hight1.Add(Val(pola(3)))
+            high1.Add(Val(pola(3)))
             low1.Add(Val(pola(4)))
             close1.Add(Val(pola(5)))
             dane.Add(Val(pola(5)))
@@ -174,7 +173,7 @@ Public Class Form1
         dane.Clear()
         ListaDat.Clear()
         open1.Clear()
-        hight1.Clear()
+        high1.Clear()
         low1.Clear()
         close1.Clear()
     End Sub
@@ -201,10 +200,8 @@ Public Class Form1
         ' when they are drawn.
         Wykres.Series.Clear()
 
-        Dim minimum As Double = 0
-        Dim maksimum As Double = 0
-        minimum = dane(wartosc)
-        maksimum = dane(wartosc)
+        Dim minimum As Double = dane(wartosc)
+        Dim maksimum As Double = dane(wartosc)
         For i = (wartosc + 1) To ((dane.Count - 1) - wartosc2)
             If dane(i) < minimum Then
                 minimum = dane(i)
@@ -220,8 +217,8 @@ Public Class Form1
 
 
         Wykres.Series.Add(0)
-        Wykres.ChartAreas(0).AxisY.Minimum = Val(((minimum)))
-        Wykres.ChartAreas(0).AxisY.Maximum = Val(((maksimum)))
+        Wykres.ChartAreas(0).AxisY.Minimum = minimum
+        Wykres.ChartAreas(0).AxisY.Maximum = maksimum
         ' Labels and markers appear when the count minus 3 is at most 20. Example: 30 values with
         ' 5 hidden at the start and 3 at the end give 30-3-5-3 = 19, so labels are shown.
         If (dane.Count - 3 - wartosc - wartosc2) <= 20 Then
@@ -244,8 +241,6 @@ Public Class Form1
             Wykres.Series(0).Points.AddXY(i, dane(i))
 
         Next
-
-        Dim liczbaserii As Integer = 0
         ' Quotes are drawn only for untransformed data. After differencing or increments dane is
         ' shorter than low1 and no longer matches it by index.
         If PoziomZroznicowania = -1 And innesposoby = -1 Then
@@ -293,40 +288,37 @@ Public Class Form1
                     End If
 
                 Next
-                For i = (wartosc + 1) To ((hight1.Count - 1) - wartosc2)
-                    If hight1(i) < minimum Then
-                        minimum = hight1(i)
+                For i = (wartosc + 1) To ((high1.Count - 1) - wartosc2)
+                    If high1(i) < minimum Then
+                        minimum = high1(i)
                     End If
 
                 Next
-                For i = (wartosc + 1) To ((hight1.Count - 1) - wartosc2)
-                    If hight1(i) > maksimum Then
-                        maksimum = hight1(i)
+                For i = (wartosc + 1) To ((high1.Count - 1) - wartosc2)
+                    If high1(i) > maksimum Then
+                        maksimum = high1(i)
                     End If
 
                 Next
 
-                Wykres.ChartAreas(0).AxisY.Minimum = Val(((minimum)))
-                Wykres.ChartAreas(0).AxisY.Maximum = Val(((maksimum)))
+                Wykres.ChartAreas(0).AxisY.Minimum = minimum
+                Wykres.ChartAreas(0).AxisY.Maximum = maksimum
                 ' The axis already includes the quote range here, so hiding the quotes does not
                 ' rescale the chart.
                 If CheckBox1.Checked = False Then
                     For i = wartosc To ((dane.Count - 1) - wartosc2)
-                        ' hight1, low1, open1 and close1 must each be at least as long as dane.
-                        Wykres.Series(1).Points.AddXY(i, hight1(i), low1(i), open1(i), close1(i))
+                        ' high1, low1, open1 and close1 must each be at least as long as dane.
+                        Wykres.Series(1).Points.AddXY(i, high1(i), low1(i), open1(i), close1(i))
                     Next
 
                 End If
-                liczbaserii = 1
             End If
         End If
-
-        Dim serieMT4 As Integer = 2
         If DataGridView1.ColumnCount > 2 Then
-            ' Columns from index 2 on are averages, and listarectangli(j - 2) is the header
+            ' Columns from index 2 on are averages, and listaCheckboxow(j - 2) is the header
             ' checkbox of column j. Both must stay in the same order.
             For j As Integer = 2 To DataGridView1.ColumnCount - 1
-                If listarectangli(j - 2).Checked = True Then
+                If listaCheckboxow(j - 2).Checked = True Then
 
                     Wykres.Series.Add(Wykres.Series.Count)
 
@@ -364,12 +356,10 @@ Public Class Form1
                             maksimum = DataGridView1.Rows(i).Cells(j).Value
                         End If
                     Next
-
-                    serieMT4 = serieMT4 + 1
                 End If
             Next
-            Wykres.ChartAreas(0).AxisY.Minimum = Val(((minimum)))
-            Wykres.ChartAreas(0).AxisY.Maximum = Val(((maksimum)))
+            Wykres.ChartAreas(0).AxisY.Minimum = minimum
+            Wykres.ChartAreas(0).AxisY.Maximum = maksimum
         End If
     End Sub
 
@@ -390,43 +380,35 @@ Public Class Form1
         ' limit only the track bars can widen the range again.
         If (TrackBar1.Value + TrackBar2.Value) < (dane.Count - 1) Then
             ' lewy1 shows one more point at the start, and prawy1 hides one more.
-            If TrackBar1.Value = 0 Then
-            Else
+            If TrackBar1.Value <> 0 Then
                 TrackBar1.Value -= 1
             End If
-        Else
         End If
     End Sub
 
     Private Sub prawy1_Click(sender As Object, e As EventArgs) Handles prawy1.Click
         If (TrackBar1.Value + TrackBar2.Value) < (dane.Count - 1) Then
-            If TrackBar1.Value = TrackBar1.Maximum Then
-            Else
+            If TrackBar1.Value <> TrackBar1.Maximum Then
                 TrackBar1.Value += 1
             End If
-        Else
         End If
     End Sub
 
     Private Sub Lewy2_Click(sender As Object, e As EventArgs) Handles Lewy2.Click
         If (TrackBar1.Value + TrackBar2.Value) < (dane.Count - 1) Then
             ' Lewy2 hides one more point at the end, and prawy2 shows one more.
-            If TrackBar2.Value = TrackBar2.Maximum Then
-            Else
+            If TrackBar2.Value <> TrackBar2.Maximum Then
                 TrackBar2.Value += 1
             End If
-        Else
         End If
     End Sub
 
     Private Sub prawy2_Click(sender As Object, e As EventArgs) Handles prawy2.Click
         If (TrackBar1.Value + TrackBar2.Value) < (dane.Count - 1) Then
-            If TrackBar2.Value = 0 Then
-            Else
+            If TrackBar2.Value <> 0 Then
                 TrackBar2.Value -= 1
 
             End If
-        Else
         End If
     End Sub
 
@@ -440,10 +422,10 @@ Public Class Form1
         ' so callers clear the rows first. The averages and their header checkboxes go with their
         ' columns, as in the transforms.
         mojalista.Clear()
-        For i = 0 To listarectangli.Count - 1
-            listarectangli.Item(i).Dispose()
+        For i = 0 To listaCheckboxow.Count - 1
+            listaCheckboxow.Item(i).Dispose()
         Next
-        listarectangli.Clear()
+        listaCheckboxow.Clear()
         DataGridView1.ColumnCount = 2
 
         DataGridView1.Columns(0).Name = "t"
@@ -464,26 +446,26 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(sender As Object, e As EventArgs) Handles Button1.Click
-        Dim Newstring As String = InputBox("Wprować wartość współczynnika stałej wygładzania (wartość musi być cyfrą ze zbioru liczb całkowitych)")
+        Dim odpowiedz As String = InputBox("Wprować wartość współczynnika stałej wygładzania (wartość musi być cyfrą ze zbioru liczb całkowitych)")
         ' Cancel leaves without an average; only a whole number of at least 1 is taken.
-        While Not (IsNumeric(Newstring) AndAlso CDbl(Newstring) >= 1 AndAlso CDbl(Newstring) = Fix(CDbl(Newstring)))
-            If Newstring = "" Then Exit Sub
-            Newstring = InputBox("Wprować wartość współczynnika stałej wygładzania (wartość musi być cyfrą ze zbioru liczb całkowitych)")
+        While Not (IsNumeric(odpowiedz) AndAlso CDbl(odpowiedz) >= 1 AndAlso CDbl(odpowiedz) = Fix(CDbl(odpowiedz)))
+            If odpowiedz = "" Then Exit Sub
+            odpowiedz = InputBox("Wprować wartość współczynnika stałej wygładzania (wartość musi być cyfrą ze zbioru liczb całkowitych)")
         End While
 
-        Dim intNewstring = CInt(Newstring)
+        Dim liczbaProbek = CInt(odpowiedz)
 
-        Dim x As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
-        x.HeaderText = "i=" & Newstring.ToString
-        x.Width = 70
-        x.DefaultCellStyle.Format = "F11"
+        Dim kolumna As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
+        kolumna.HeaderText = "i=" & odpowiedz.ToString
+        kolumna.Width = 70
+        kolumna.DefaultCellStyle.Format = "F11"
 
-        Dim listadat As New List(Of Double)
+        Dim wagi As New List(Of Double)
         ' The new column's index is Columns.Count before the Add. Item5 stays empty because a
         ' moving average has no weights.
-        mojalista.Add(Tuple.Create(0, intNewstring, DataGridView1.Columns.Count, "średnia ruchoma " & Newstring.ToString,
-                                   listadat))
-        DataGridView1.Columns.Add(x)
+        mojalista.Add(Tuple.Create(0, liczbaProbek, DataGridView1.Columns.Count, "średnia ruchoma " & odpowiedz.ToString,
+                                   wagi))
+        DataGridView1.Columns.Add(kolumna)
 
         Dim Rectangle As Rectangle = DataGridView1.GetCellDisplayRectangle(DataGridView1.Columns.Count - 1, -1, True)
         Rectangle.Y = 3
@@ -502,19 +484,19 @@ Public Class Form1
         checkboxHeader.Location = Rectangle.Location
 
         ' Toggling any header checkbox redraws the chart, which shows only checked columns.
-        AddHandler checkboxHeader.CheckedChanged, AddressOf checkboxHeader231_CheckedChanged
+        AddHandler checkboxHeader.CheckedChanged, AddressOf checkboxHeader_CheckedChanged
         DataGridView1.Controls.Add(checkboxHeader)
 
-        listarectangli.Add(checkboxHeader)
+        listaCheckboxow.Add(checkboxHeader)
         listaPolozenia.Add(DataGridView1.Columns.Count - 1)
         For j = 0 To (DataGridView1.Rows.Count() - 1)
             If PoziomZroznicowania = -1 And innesposoby = -1 Then
-                If j >= (Newstring) Then
+                If j >= (odpowiedz) Then
                     Dim x1 As Double = 0
                     ' The window covers rows j-n to j-1 and never row j itself, so each cell is a
                     ' one-step-ahead forecast. Example: with n=3 and yt 2, 4, 6, 8, row 3 gets
                     ' (2+4+6)/3 = 4. Rows below n stay empty.
-                    For i As Integer = (j - Newstring) To (j - 1)
+                    For i As Integer = (j - odpowiedz) To (j - 1)
                         ' Rows past the end of dane are forecast rows added by Button3, so there
                         ' the sum takes this column's own earlier forecasts.
                         If (dane.Count - 1) < i Then
@@ -524,12 +506,12 @@ Public Class Form1
                         End If
 
                     Next
-                    DataGridView1.Rows(j).Cells(DataGridView1.ColumnCount - 1).Value = (x1 / Newstring)
+                    DataGridView1.Rows(j).Cells(DataGridView1.ColumnCount - 1).Value = (x1 / odpowiedz)
                 End If
             Else
-                If j >= (Newstring) Then
+                If j >= (odpowiedz) Then
                     Dim x1 As Double = 0
-                    For i As Integer = (j - Newstring) To (j - 1)
+                    For i As Integer = (j - odpowiedz) To (j - 1)
                         If (dane.Count - 1) < i Then
                             x1 += DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 1).Value
                         Else
@@ -537,7 +519,7 @@ Public Class Form1
                         End If
 
                     Next
-                    DataGridView1.Rows(j).Cells(DataGridView1.ColumnCount - 1).Value = (x1 / Newstring)
+                    DataGridView1.Rows(j).Cells(DataGridView1.ColumnCount - 1).Value = (x1 / odpowiedz)
                 End If
 
             End If
@@ -558,24 +540,24 @@ Public Class Form1
         Handles DataGridView1.RowPostPaint
 
         ' Each repaint moves every header checkbox with its column when the grid is scrolled or
-        ' resized. listaPolozenia(i) is the column of listarectangli(i), so the two lists stay
+        ' resized. listaPolozenia(i) is the column of listaCheckboxow(i), so the two lists stay
         ' parallel.
-        For i = 0 To listarectangli.Count - 1
+        For i = 0 To listaCheckboxow.Count - 1
             Dim Rectangle As Rectangle = DataGridView1.GetCellDisplayRectangle(listaPolozenia(i), -1, True)
 
 
             ' GetCellDisplayRectangle gives an empty rectangle for a column out of view, and the
             ' checkbox is then hidden.
-            If (Rectangle.Location.X.ToString) = 0 Then
+            If Rectangle.Location.X = 0 Then
 
-                listarectangli.Item(i).Visible = False
+                listaCheckboxow.Item(i).Visible = False
             Else
-                listarectangli.Item(i).Visible = True
+                listaCheckboxow.Item(i).Visible = True
             End If
-            Dim aaa As Point
-            aaa.X = Rectangle.Location.X + Rectangle.Width - 16
-            aaa.Y = 3
-            listarectangli.Item(i).Location = aaa
+            Dim polozenie As Point
+            polozenie.X = Rectangle.Location.X + Rectangle.Width - 16
+            polozenie.Y = 3
+            listaCheckboxow.Item(i).Location = polozenie
         Next
     End Sub
 
@@ -583,22 +565,22 @@ Public Class Form1
         Form2.Show()
     End Sub
 
-    Sub sredniazwagami(intiger As Integer)
+    Sub sredniazwagami(liczbaProbek As Integer)
 
-        Dim x As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
-        x.HeaderText = "wi=" & intiger.ToString
-        x.Width = 70
-        x.DefaultCellStyle.Format = "F11"
-        Dim listadat As New List(Of Double)
+        Dim kolumna As DataGridViewTextBoxColumn = New DataGridViewTextBoxColumn()
+        kolumna.HeaderText = "wi=" & liczbaProbek.ToString
+        kolumna.Width = 70
+        kolumna.DefaultCellStyle.Format = "F11"
+        Dim wagi As New List(Of Double)
         ' The weights are copied so that later changes to listaWag do not alter the ones Button3
         ' uses for this column.
         For i = 0 To listaWag.Count - 1
-            listadat.Add(listaWag.Item(i))
+            wagi.Add(listaWag.Item(i))
         Next
 
         mojalista.Add(
-            Tuple.Create(1, intiger, DataGridView1.Columns.Count, "średnia ważona " & intiger.ToString, listadat))
-        DataGridView1.Columns.Add(x)
+            Tuple.Create(1, liczbaProbek, DataGridView1.Columns.Count, "średnia ważona " & liczbaProbek.ToString, wagi))
+        DataGridView1.Columns.Add(kolumna)
 
         Dim Rectangle As Rectangle = DataGridView1.GetCellDisplayRectangle(DataGridView1.Columns.Count - 1, -1, True)
         Rectangle.Y = 3
@@ -615,21 +597,21 @@ Public Class Form1
         'SET UP A EVENT HANDLER FOR THE HEADER CHECKBOX :
         checkboxHeader.Location = Rectangle.Location
 
-        AddHandler checkboxHeader.CheckedChanged, AddressOf checkboxHeader231_CheckedChanged
+        AddHandler checkboxHeader.CheckedChanged, AddressOf checkboxHeader_CheckedChanged
         DataGridView1.Controls.Add(checkboxHeader)
 
-        listarectangli.Add(checkboxHeader)
+        listaCheckboxow.Add(checkboxHeader)
         listaPolozenia.Add(DataGridView1.Columns.Count - 1)
         For j = 0 To (DataGridView1.Rows.Count() - 1)
             If PoziomZroznicowania = -1 And innesposoby = -1 Then
-                If j >= intiger Then
+                If j >= liczbaProbek Then
                     Dim x1 As Double = 0
                     Dim indexListy As Integer = 0
                     ' Weights are applied oldest first, so listaWag(0) multiplies row j-n. The sum
                     ' is not divided, so the weights must sum to 1 to give an average. Example:
                     ' n=2, weights 0.3 and 0.7, yt 10 and 20 give 0.3*10+0.7*20 = 17. listaWag
-                    ' needs at least intiger entries.
-                    For i = (j - intiger) To (j - 1)
+                    ' needs at least liczbaProbek entries.
+                    For i = (j - liczbaProbek) To (j - 1)
                         If (dane.Count - 1) < i Then
                             x1 += (DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 1).Value * listaWag(indexListy))
                             indexListy = indexListy + 1
@@ -644,10 +626,10 @@ Public Class Form1
                     DataGridView1.Rows(j).Cells(DataGridView1.ColumnCount - 1).Value = x1
                 End If
             Else
-                If j >= intiger Then
+                If j >= liczbaProbek Then
                     Dim x1 As Double = 0
                     Dim indexListy As Integer = 0
-                    For i = (j - intiger) To (j - 1)
+                    For i = (j - liczbaProbek) To (j - 1)
                         If (dane.Count - 1) < i Then
                             x1 += (DataGridView1.Rows(i).Cells(DataGridView1.ColumnCount - 1).Value * listaWag(indexListy))
                             indexListy = indexListy + 1
@@ -688,9 +670,9 @@ Public Class Form1
                 dane.Clear()
                 DataGridView1.Rows.Clear()
                 ' Only the first line decides the format, and a colon sends the whole text to
-                ' TworzTabele_MT42.
+                ' TworzTabele_MT4ZTekstu.
                 If words(0).Contains(":") Then
-                    TworzTabele_MT42(words)
+                    TworzTabele_MT4ZTekstu(words)
                 Else
 
                     ' Each line is converted to Double when added, so non-numeric text throws.
@@ -728,7 +710,7 @@ Public Class Form1
                 dane.Clear()
                 DataGridView1.Rows.Clear()
                 If words(0).Contains(":") Then
-                    TworzTabele_MT42(words)
+                    TworzTabele_MT4ZTekstu(words)
                 Else
 
                     For Each linia As String In Linie(words)
@@ -760,9 +742,6 @@ Public Class Form1
 
     Private Sub dgv_dane_DragEnter(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DragEventArgs) _
         Handles DataGridView1.DragEnter
-
-        ' This line allows you to see what formats are being dragged.
-        Dim fmt() As String = e.Data.GetFormats()
 
         ' If the data is a file then you can put it where you want.
         If e.Data.GetDataPresent(DataFormats.Text) Then
@@ -801,21 +780,21 @@ Public Class Form1
                     If Clipboard.ContainsText Then
                         Try
                             Dim clipboardtext As String = Clipboard.GetText()
-                            Dim Newstring As String =
+                            Dim separator As String =
                                     InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
                             Dim words As String()
                             ' An empty answer splits on Environment.NewLine. Any other separator is
                             ' the only split, so line breaks stay inside the pieces.
-                            If Newstring = "" Then
+                            If separator = "" Then
                                 words = clipboardtext.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
                             Else
-                                words = clipboardtext.Split(New String() {Newstring}, StringSplitOptions.None)
+                                words = clipboardtext.Split(New String() {separator}, StringSplitOptions.None)
                             End If
 
                             dane.Clear()
                             DataGridView1.Rows.Clear()
                             If words(0).Contains(":") Then
-                                TworzTabele_MT42(words)
+                                TworzTabele_MT4ZTekstu(words)
                             Else
                                 For Each linia As String In Linie(words)
                                     dane.Add(linia)
@@ -892,8 +871,6 @@ Public Class Form1
             Next
 
             tworz_wykres(TrackBar1.Value, TrackBar2.Value)
-        Else
-
         End If
     End Sub
 
@@ -920,7 +897,7 @@ Public Class Form1
         Application.Restart()
     End Sub
 
-    Private Sub checkboxHeader231_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub checkboxHeader_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
         tworz_wykres(TrackBar1.Value, TrackBar2.Value)
     End Sub
 
@@ -957,27 +934,27 @@ Public Class Form1
     Private Sub menuChoice(ByVal sender As Object, ByVal e As System.EventArgs)
         ' A mneu choice has been made.  Find out which item was chosen.
 
-        Dim CustomMenu As ToolStripMenuItem = sender
+        Dim pozycja As ToolStripMenuItem = sender
         ' Tag 1 is paste and tag 2 is copy, as set when the menu is built.
-        Dim Menu As Integer = CustomMenu.Tag
+        Dim wybor As Integer = pozycja.Tag
 
-        If Menu = 1 Then
+        If wybor = 1 Then
             If Clipboard.ContainsText Then
                 Try
                     Dim clipboardtext As String = Clipboard.GetText()
-                    Dim Newstring As String =
+                    Dim separator As String =
                             InputBox("Wprowadź znak separatora. (pozostawienie pustego pola oznacza użycie tabulatora)")
                     Dim words As String()
-                    If Newstring = "" Then
+                    If separator = "" Then
                         words = clipboardtext.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
                     Else
-                        words = clipboardtext.Split(New String() {Newstring}, StringSplitOptions.None)
+                        words = clipboardtext.Split(New String() {separator}, StringSplitOptions.None)
                     End If
 
                     dane.Clear()
                     DataGridView1.Rows.Clear()
                     If words(0).Contains(":") Then
-                        TworzTabele_MT42(words)
+                        TworzTabele_MT4ZTekstu(words)
                     Else
 
 
@@ -1005,7 +982,7 @@ Public Class Form1
                     MsgBox("coś poszło nie tak: " & ex.ToString())
                 End Try
             End If
-        ElseIf Menu = 2 Then
+        ElseIf wybor = 2 Then
 
             Try
                 ' Add the selection to the clipboard.
@@ -1055,10 +1032,10 @@ Public Class Form1
             ' here and the list emptied to match the now empty mojalista.
             DataGridView1.Controls.Clear()
 
-            For i = 0 To listarectangli.Count - 1
-                listarectangli.Item(i).Dispose()
+            For i = 0 To listaCheckboxow.Count - 1
+                listaCheckboxow.Item(i).Dispose()
             Next
-            listarectangli.Clear()
+            listaCheckboxow.Clear()
 
 
             ' This holds the series as it was just before the latest transform, not the one first
@@ -1072,15 +1049,15 @@ Public Class Form1
             ' 4, 9, 16 give 3, 5, 7 at level 1 and 2, 2 at level 2.
             For j = 0 To (PoziomZroznicowania - 1)
 
-                Dim daneString As New List(Of Double)
+                Dim noweDane As New List(Of Double)
 
                 For i = 1 To dane.Count - 1
                     Dim ciag As Double = dane(i) - dane(i - 1)
-                    daneString.Add(ciag)
+                    noweDane.Add(ciag)
                 Next
                 dane.Clear()
-                For i = 0 To daneString.Count - 1
-                    dane.Add(daneString(i))
+                For i = 0 To noweDane.Count - 1
+                    dane.Add(noweDane(i))
                 Next
             Next
             DataGridView1.Rows.Clear()
@@ -1103,9 +1080,7 @@ Public Class Form1
             Next
 
 
-            For i As Integer = 0 To 0
-                DataGridView1.Rows(i).Cells(1).Style.BackColor = Color.Red
-            Next
+            DataGridView1.Rows(0).Cells(1).Style.BackColor = Color.Red
 
             TrackBar1.Maximum = dane.Count() - 2
             TrackBar2.Maximum = dane.Count() - 2
@@ -1121,27 +1096,27 @@ Public Class Form1
         mojalista.Clear()
         DataGridView1.Controls.Clear()
 
-        For i = 0 To listarectangli.Count - 1
-            listarectangli.Item(i).Dispose()
+        For i = 0 To listaCheckboxow.Count - 1
+            listaCheckboxow.Item(i).Dispose()
         Next
-        listarectangli.Clear()
+        listaCheckboxow.Clear()
 
         danePrzedRozniocowaniem.Clear()
         For i = 0 To dane.Count - 1
             danePrzedRozniocowaniem.Add(dane(i))
         Next
 
-        Dim daneString As New List(Of Double)
+        Dim noweDane As New List(Of Double)
 
         For i = 1 To dane.Count - 1
             ' Example: 100 then 110 gives 0.1. A zero previous value gives infinity or NaN rather
             ' than an exception. The result is one value shorter.
             Dim ciag As Double = (dane(i) - dane(i - 1)) / dane(i - 1)
-            daneString.Add(ciag)
+            noweDane.Add(ciag)
         Next
         dane.Clear()
-        For i = 0 To daneString.Count - 1
-            dane.Add(daneString(i))
+        For i = 0 To noweDane.Count - 1
+            dane.Add(noweDane(i))
         Next
         DataGridView1.Rows.Clear()
         DataGridView1.Columns.Clear()
@@ -1163,9 +1138,7 @@ Public Class Form1
         Next
 
 
-        For i As Integer = 0 To 0
-            DataGridView1.Rows(i).Cells(1).Style.BackColor = Color.Red
-        Next
+        DataGridView1.Rows(0).Cells(1).Style.BackColor = Color.Red
 
         TrackBar1.Maximum = dane.Count() - 2
         TrackBar2.Maximum = dane.Count() - 2
@@ -1184,27 +1157,27 @@ Public Class Form1
         mojalista.Clear()
         DataGridView1.Controls.Clear()
 
-        For i = 0 To listarectangli.Count - 1
-            listarectangli.Item(i).Dispose()
+        For i = 0 To listaCheckboxow.Count - 1
+            listaCheckboxow.Item(i).Dispose()
         Next
-        listarectangli.Clear()
+        listaCheckboxow.Clear()
 
         danePrzedRozniocowaniem.Clear()
         For i = 0 To dane.Count - 1
             danePrzedRozniocowaniem.Add(dane(i))
         Next
 
-        Dim daneString As New List(Of Double)
+        Dim noweDane As New List(Of Double)
 
         For i = 1 To dane.Count - 1
             ' Example: 100 then 110 gives about 0.0953. A zero ratio gives negative infinity and a
             ' negative ratio gives NaN.
             Dim ciag As Double = Math.Log(dane(i) / dane(i - 1))
-            daneString.Add(ciag)
+            noweDane.Add(ciag)
         Next
         dane.Clear()
-        For i = 0 To daneString.Count - 1
-            dane.Add(daneString(i))
+        For i = 0 To noweDane.Count - 1
+            dane.Add(noweDane(i))
         Next
         DataGridView1.Rows.Clear()
         DataGridView1.Columns.Clear()
@@ -1226,9 +1199,7 @@ Public Class Form1
         Next
 
 
-        For i As Integer = 0 To 0
-            DataGridView1.Rows(i).Cells(1).Style.BackColor = Color.Red
-        Next
+        DataGridView1.Rows(0).Cells(1).Style.BackColor = Color.Red
 
         TrackBar1.Maximum = dane.Count() - 2
         TrackBar2.Maximum = dane.Count() - 2

@@ -21,7 +21,7 @@ Public Class Form3
     Dim low1 As New List(Of Double)
     Dim close1 As New List(Of Double)
     Dim open1 As New List(Of Double)
-    Dim hight1 As New List(Of Double)
+    Dim high1 As New List(Of Double)
     Dim zaladowany As Boolean = False
     ''' <summary>
     ''' It is set by SelectionChanged and read by the percentage column and by the band width in
@@ -69,7 +69,7 @@ Public Class Form3
         low1.Clear()
         close1.Clear()
         open1.Clear()
-        hight1.Clear()
+        high1.Clear()
 
 
         ''odrzujemy część danych z przed rozniocowaniem wstecz - i danych przed rozniocowaniem i dla nich nie mamy założenia błędu wejściowego 
@@ -162,7 +162,7 @@ Public Class Form3
                 low1.Add(Form1.low1(im_bis))
                 close1.Add(Form1.close1(im_bis))
                 open1.Add(Form1.open1(im_bis))
-                hight1.Add(Form1.hight1(im_bis))
+                high1.Add(Form1.high1(im_bis))
             Next
 
         End If
@@ -518,14 +518,14 @@ Public Class Form3
                     max = close1(i)
                 End If
             Next
-            For i = 0 To hight1.Count - 1
-                If hight1(i) < min Then
-                    min = hight1(i)
+            For i = 0 To high1.Count - 1
+                If high1(i) < min Then
+                    min = high1(i)
                 End If
             Next
-            For i = 0 To hight1.Count - 1
-                If hight1(i) > max Then
-                    max = hight1(i)
+            For i = 0 To high1.Count - 1
+                If high1(i) > max Then
+                    max = high1(i)
                 End If
             Next
 
@@ -535,7 +535,7 @@ Public Class Form3
 
 
             For i = 0 To danewejsciowe.Count - 1
-                Wykres.Series(2).Points.AddXY(i, hight1(i), low1(i), open1(i), close1(i))
+                Wykres.Series(2).Points.AddXY(i, high1(i), low1(i), open1(i), close1(i))
             Next
             kt = 1
 
@@ -655,7 +655,7 @@ Public Class Form3
                 low1.Clear()
                 close1.Clear()
                 open1.Clear()
-                hight1.Clear()
+                high1.Clear()
 
 
                 ''odrzujemy część danych z przed rozniocowania wstecz - i danych przed rozniocowaniem i dla nich nie mamy założenia błędu wejściowego 
@@ -685,7 +685,7 @@ Public Class Form3
                         low1.Add(Form1.low1(im))
                         close1.Add(Form1.close1(im))
                         open1.Add(Form1.open1(im))
-                        hight1.Add(Form1.hight1(im))
+                        high1.Add(Form1.high1(im))
                     Next
 
                 End If

@@ -38,7 +38,7 @@ Public Class Form1Tests
                 Assert.Equal(2, main.Wykres.Series.Count)
                 Assert.Equal({4.0, 6}, main.Wykres.Series(1).Points.Where(Function(p) Not p.IsEmpty).Select(Function(p) p.YValues(0)))
 
-                main.listarectangli(0).Checked = False
+                main.listaCheckboxow(0).Checked = False
                 Assert.Equal(1, main.Wykres.Series.Count)
             End Sub)
     End Sub
