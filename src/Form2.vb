@@ -3,7 +3,7 @@ Public Class Form2
     Dim mojewagi As New List(Of Double)
     Private mojedane As New List(Of Double)
     Dim stopp As Boolean = False
-    Private data_array As New List(Of Double)
+    Private wartosciWag As New List(Of Double)
     Dim bufor As New List(Of String)
     Dim bufferList As New List(Of String())
     Dim mojprzedzialLow As New List(Of Double)
@@ -14,7 +14,7 @@ Public Class Form2
     Dim wspolczynnikiWagNajmniejsze() As String
     Private anulowano As Boolean = False
     Dim uzytezmniejszenie As Double
-    Dim wybranyindex As Integer
+    Dim liczbaCyfr As Integer
 
     Private Sub Form2_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         Try
@@ -131,27 +131,26 @@ Public Class Form2
 
     Private Sub Button4_Click(sender As System.Object, e As System.EventArgs) Handles Button4.Click
         stopp = False
-        data_array.Clear()
+        wartosciWag.Clear()
         bufor.Clear()
         bufferList.Clear()
         DataGridView2.Rows.Clear()
         DataGridView3.Rows.Clear()
 
         ' Rounding digits grow with the chosen step: 0,1 gives 3 digits, 0,0001 gives 12.
-        Dim itPoint As Integer = (ComboBox3.SelectedIndex + 1) * 3
-        wybranyindex = itPoint
-        Dim get_Start As Double = 0
+        liczbaCyfr = (ComboBox3.SelectedIndex + 1) * 3
+        Dim poczatek As Double = 0
         ' The list items use a comma as decimal separator, so CDec reads them as intended only
         ' under a culture that uses a comma.
-        Dim get_End As Double = 1 + CDec(ComboBox3.Text)
-        Dim get_Step As Double = CDec(ComboBox3.Text)
+        Dim koniec As Double = 1 + CDec(ComboBox3.Text)
+        Dim krok As Double = CDec(ComboBox3.Text)
 
         ' The end is one step past 1 so that accumulated floating error cannot skip 1. Values are
         ' rounded and kept within 0..1, so step 0,1 yields 0, 0,1 … 1.
-        For i As Double = get_Start To get_End Step get_Step
-            If Math.Round(i, itPoint) >= 0 Then
-                If Math.Round(i, itPoint) <= 1 Then
-                    data_array.Add(Math.Round(i, itPoint).ToString)  ' Add wartości do kolekcji
+        For i As Double = poczatek To koniec Step krok
+            If Math.Round(i, liczbaCyfr) >= 0 Then
+                If Math.Round(i, liczbaCyfr) <= 1 Then
+                    wartosciWag.Add(Math.Round(i, liczbaCyfr).ToString)  ' Add wartości do kolekcji
                 End If
             End If
         Next i
@@ -201,31 +200,31 @@ Public Class Form2
 
 
     ''' <summary>
-    ''' Builds every k-long tuple of grid values from data_array as a ";"-joined string, one
+    ''' Builds every k-long tuple of grid values from wartosciWag as a ";"-joined string, one
     ''' recursion level per weight. Tuples explored grow as n^k: with step 0,1 there are 11 values,
     ''' so k = 2 gives 121 tuples and k = 4 gives 14641.
     ''' </summary>
     Public Sub Permute(Root As String, Depth As Integer, ByVal Buffer As List(Of String))
-        For Each liba As Double In data_array
+        For Each waga As Double In wartosciWag
             ' At the last level the tuple is complete and is split back into its k weights.
             If Depth <= 1 Then                'dla Depth = 1
-                Dim wewnetrznewagi() As String = (Root & liba.ToString).Split(";")
+                Dim wewnetrznewagi() As String = (Root & waga.ToString).Split(";")
 
-                Dim somaty As Decimal = 0
-                Dim stolp As Boolean = False
+                Dim suma As Decimal = 0
+                Dim pozaPrzedzialem As Boolean = False
                 For i As Integer = 0 To wewnetrznewagi.Count - 1
-                    If Not stolp Then
-                        somaty += wewnetrznewagi(i)
+                    If Not pozaPrzedzialem Then
+                        suma += wewnetrznewagi(i)
 
-                        ' mojprzedzialLow is filled only by Button6. data_array then holds the
+                        ' mojprzedzialLow is filled only by Button6. wartosciWag then holds the
                         ' union of all weights' windows, so each weight is checked against its own
                         ' window, and a miss zeroes the sum so the tuple is dropped.
                         If mojprzedzialLow.Count > 0 Then
                             If wewnetrznewagi(i) >= mojprzedzialLow(i) And
                                 wewnetrznewagi(i) <= mojprzedzialmax(i) Then
                             Else
-                                stolp = True
-                                somaty = 0
+                                pozaPrzedzialem = True
+                                suma = 0
                             End If
                         End If
 
@@ -236,9 +235,9 @@ Public Class Form2
 
                 ' Only tuples whose weights add up to exactly 1, summed as decimals, are kept;
                 ' bufferList is what BackgroundWorker2 scores.
-                If somaty = 1 Then
+                If suma = 1 Then
                     bufferList.Add(wewnetrznewagi)
-                    Buffer.Add(Root & liba.ToString & "=" & somaty.ToString)
+                    Buffer.Add(Root & waga.ToString & "=" & suma.ToString)
                     Label8.Invoke(New MethodInvoker(Sub() Label8.Text = "Obliczanie ilości kombinacji: " & bufferList.Count.ToString))
                 End If
 
@@ -247,7 +246,7 @@ Public Class Form2
                 ' stopp is the only thing that ends the recursion early; CancelAsync alone does
                 ' not.
                 If Not stopp Then
-                    Permute(Root & liba.ToString & ";", Depth - 1, Buffer)
+                    Permute(Root & waga.ToString & ";", Depth - 1, Buffer)
                 End If
 
             End If
@@ -262,7 +261,7 @@ Public Class Form2
     ''' </summary>
     Private Sub sprawdzajWagi(ByVal listaWagwewnetrznych() As String)
         Dim rodzajpomiaru As Integer
-        Dim najmniejszaMPE As Double = 0
+        Dim sumaBledow As Double = 0
         ' The selected metric is read through Invoke because this runs on the worker thread.
         ComboBox2.Invoke(New MethodInvoker(Sub() rodzajpomiaru = ComboBox2.SelectedIndex))
 
@@ -280,9 +279,9 @@ Public Class Form2
                 Next
                 ' Mode 0 adds signed errors, so overs and unders cancel; mode 1 adds squares.
                 If rodzajpomiaru = 0 Then
-                    najmniejszaMPE += (mojedane(i) - suma)  'MPE
+                    sumaBledow += (mojedane(i) - suma)  'ME
                 ElseIf rodzajpomiaru = 1 Then
-                    najmniejszaMPE += (mojedane(i) - suma) ^ 2  'RMSE
+                    sumaBledow += (mojedane(i) - suma) ^ 2  'RMSE
                 End If
             End If
         Next
@@ -291,22 +290,22 @@ Public Class Form2
         ' so ties keep the earlier tuple; a signed mean error is judged by its size.
         If wspolczynnikiWagNajmniejsze.Count = 0 Then
             If rodzajpomiaru = 0 Then
-                najmniejsza = najmniejszaMPE / (mojedane.Count - k)
+                najmniejsza = sumaBledow / (mojedane.Count - k)
             ElseIf rodzajpomiaru = 1 Then
-                najmniejsza = Math.Sqrt(najmniejszaMPE / (mojedane.Count - k))
+                najmniejsza = Math.Sqrt(sumaBledow / (mojedane.Count - k))
             End If
 
             wspolczynnikiWagNajmniejsze = listaWagwewnetrznych
         Else
-            Dim najmniejszaMPE2 As Double
+            Dim blad As Double
             If rodzajpomiaru = 0 Then
-                najmniejszaMPE2 = najmniejszaMPE / (mojedane.Count - k)
+                blad = sumaBledow / (mojedane.Count - k)
             ElseIf rodzajpomiaru = 1 Then
-                najmniejszaMPE2 = Math.Sqrt(najmniejszaMPE / (mojedane.Count - k))
+                blad = Math.Sqrt(sumaBledow / (mojedane.Count - k))
             End If
 
-            If Math.Abs(najmniejszaMPE2) < Math.Abs(najmniejsza) Then
-                najmniejsza = najmniejszaMPE2
+            If Math.Abs(blad) < Math.Abs(najmniejsza) Then
+                najmniejsza = blad
                 wspolczynnikiWagNajmniejsze = listaWagwewnetrznych
             End If
         End If
@@ -316,9 +315,9 @@ Public Class Form2
         ' otherwise only the best is kept.
         If bufferList.Count < 10000 Then
             If rodzajpomiaru = 0 Then
-                najmniejsze.Add(najmniejszaMPE / (mojedane.Count - k))
+                najmniejsze.Add(sumaBledow / (mojedane.Count - k))
             ElseIf rodzajpomiaru = 1 Then
-                najmniejsze.Add(Math.Sqrt(najmniejszaMPE / (mojedane.Count - k)))
+                najmniejsze.Add(Math.Sqrt(sumaBledow / (mojedane.Count - k)))
             End If
             wspolczynnikiWag.Add(listaWagwewnetrznych)
         End If
@@ -389,7 +388,6 @@ Public Class Form2
 
         Button6.Enabled = True
         Button4.Enabled = True
-        Button6.Enabled = True
 
     End Sub
 
@@ -399,18 +397,16 @@ Public Class Form2
 
     Private Sub Button6_Click(sender As System.Object, e As System.EventArgs) Handles Button6.Click
         ' Math.Round accepts at most 15 digits, so refinement stops there.
-        If wybranyindex + 1 <= 15 Then
+        If liczbaCyfr + 1 <= 15 Then
             stopp = False
-            data_array.Clear()
+            wartosciWag.Clear()
             bufor.Clear()
             bufferList.Clear()
             DataGridView2.Rows.Clear()
             DataGridView3.Rows.Clear()
             mojprzedzialLow.Clear()
             mojprzedzialmax.Clear()
-            wybranyindex += 1
-
-            Dim itPoint As Integer = wybranyindex
+            liczbaCyfr += 1
             ' Each refinement uses a step ten times finer around the last best tuple.
             uzytezmniejszenie = uzytezmniejszenie * 0.1
 
@@ -419,15 +415,15 @@ Public Class Form2
             For i As Integer = 0 To wspolczynnikiWagNajmniejsze.Count - 1
                 mojprzedzialLow.Add(CDbl(wspolczynnikiWagNajmniejsze(i)) - uzytezmniejszenie * 5)
                 mojprzedzialmax.Add(CDbl(wspolczynnikiWagNajmniejsze(i)) + uzytezmniejszenie * 5)
-                Dim get_Start As Double = CDbl(wspolczynnikiWagNajmniejsze(i)) - uzytezmniejszenie * 5
-                Dim get_End As Double = CDbl(wspolczynnikiWagNajmniejsze(i)) + uzytezmniejszenie * 5
-                Dim get_Step As Double = CDec(uzytezmniejszenie)
+                Dim poczatek As Double = CDbl(wspolczynnikiWagNajmniejsze(i)) - uzytezmniejszenie * 5
+                Dim koniec As Double = CDbl(wspolczynnikiWagNajmniejsze(i)) + uzytezmniejszenie * 5
+                Dim krok As Double = CDec(uzytezmniejszenie)
 
 
-                For j As Double = get_Start To get_End Step get_Step
-                    If Math.Round(j, itPoint) >= 0 Then
-                        If Math.Round(j, itPoint) <= 1 Then
-                            data_array.Add(Math.Round(j, itPoint).ToString)  ' Add wartości do kolekcji
+                For j As Double = poczatek To koniec Step krok
+                    If Math.Round(j, liczbaCyfr) >= 0 Then
+                        If Math.Round(j, liczbaCyfr) <= 1 Then
+                            wartosciWag.Add(Math.Round(j, liczbaCyfr).ToString)  ' Add wartości do kolekcji
                         End If
                     End If
                 Next j
