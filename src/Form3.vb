@@ -22,7 +22,6 @@ Public Class Form3
     Dim close1 As New List(Of Double)
     Dim open1 As New List(Of Double)
     Dim high1 As New List(Of Double)
-    Dim zaladowany As Boolean = False
     ''' <summary>
     ''' It is set by SelectionChanged and read by the percentage column and by the band width in
     ''' tworz_wykres.
@@ -76,7 +75,7 @@ Public Class Form3
 
         'uzyskane dane średniej/ średniej ważonej jest już rozniocowane 
         'dlatego przy nakładaniu na siebie trzeba ogarnąć przy zerowaniu średnich oprócz poziomu -1 
-        Dim dodaj_gdy_dzienone_rozniocowane As Double
+        Dim prognozaBezRoznicowania As Double
 
         ' Level -1 means no differencing, so the window values and the forecasts are both read
         ' directly from dane and the Form1 grid.
@@ -110,7 +109,7 @@ Public Class Form3
             For im As Integer = NumericUpDown1.Value - 1 To 0 Step -1
 
                 'oraz dla zero wstecz czyli aktualnego błędu
-                dodaj_gdy_dzienone_rozniocowane = 0
+                prognozaBezRoznicowania = 0
                 ' For differencing level d, the forecast of the d-th difference is turned back
                 ' into a level by adding the last d real values with alternating binomial weights:
                 ' x = f + C(d,1)x(t-1) - C(d,2)x(t-2) + ... . Each Case is one row of Pascal's
@@ -124,30 +123,30 @@ Public Class Form3
                         ' are therefore taken as ending at the same time step, and the lag terms
                         ' start one step before the forecast. For example, a differenced forecast
                         ' of 3 after a real value of 50 gives 53.
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)
                     Case 2
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+2 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+2 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)
                     Case 3
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)
                     Case 4
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)
                     Case 5
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)
                     Case 6
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+20 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+20 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)
                     Case 7
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)
                     Case 8
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+70 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+70 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)
                     Case 9
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)
                     Case 10
-                        dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+252 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 11 - im)
+                        prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+252 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 11 - im)
                 End Select
 
                 ' im runs from Value - 1 down to 0, so entries are added oldest first and
                 ' bladwejsciowy(k) lines up with danewejsciowe(k).
-                bladwejsciowy.Add(dodaj_gdy_dzienone_rozniocowane)
+                bladwejsciowy.Add(prognozaBezRoznicowania)
             Next
 
         End If
@@ -172,8 +171,6 @@ Public Class Form3
         DataGridView2.Rows.Clear()
         DataGridView2.Columns.Clear()
 
-        Dim pomList As List(Of Double)
-
         ' There is one column per weight. An empty Item5 leaves DataGridView2 with no columns and
         ' no rows.
         If Form1.mojalista(DataGridView1.CurrentRow.Index).Item5.Count > 0 Then
@@ -181,14 +178,13 @@ Public Class Form3
             'uzupełnianie nagłówków kolumn policzba kolumn zgodna z liczbą wag 
 
             For li = 0 To Form1.mojalista(DataGridView1.CurrentRow.Index).Item5.Count - 1
-                Dim yourColumn As New DataGridViewTextBoxColumn()
-                With yourColumn
+                Dim kolumna As New DataGridViewTextBoxColumn()
+                With kolumna
                     .HeaderText = "w_" & li.ToString
                     .Width = 50
                     .DefaultCellStyle.Format = "F11"
                 End With
-                pomList = New List(Of Double)
-                DataGridView2.Columns.Add(yourColumn)
+                DataGridView2.Columns.Add(kolumna)
 
             Next
 
@@ -229,13 +225,8 @@ Public Class Form3
         ' E is the plain sum of errors, so positive and negative errors cancel.
         Label5.Text = suma.ToString
 
-        If Form1.PoziomZroznicowania = -1 Then
-            ' If no row has a forecast, n is 0 and the Double division gives NaN instead of
-            ' throwing.
-            Label6.Text = suma / (Form1.dane.Count - Form1.mojalista(DataGridView1.CurrentRow.Index).Item2)
-        Else
-            Label6.Text = suma / (Form1.dane.Count - Form1.mojalista(DataGridView1.CurrentRow.Index).Item2)
-        End If
+        ' If no row has a forecast, n is 0 and the Double division gives NaN instead of throwing.
+        Label6.Text = suma / (Form1.dane.Count - Form1.mojalista(DataGridView1.CurrentRow.Index).Item2)
 
         'mse 
         Dim sumamse As Double = 0
@@ -339,7 +330,7 @@ Public Class Form3
                     ' because each one is a lag for the next.
                     DataGridView3.Rows.Add()
 
-                    dodaj_gdy_dzienone_rozniocowane = 0
+                    prognozaBezRoznicowania = 0
                     ' This is the same binomial inversion as for the history, but the lags come
                     ' from kopiaprzedrozniocowanie. The end of that list already holds the
                     ' forecasts rebuilt in earlier passes, so later steps use earlier forecasts as
@@ -347,37 +338,37 @@ Public Class Form3
                     ' forecasts 2 and then 3 give 12 and then 15.
                     Select Case Form1.PoziomZroznicowania
                         Case 1
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)
                             'poza pierwsza lista kopia wypizanmy od konca K(N-1) bo potrzebujemy N do jej wyznaczenia 
                         Case 2
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+2 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+2 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)
                         Case 3
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+3 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+3 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+3 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+3 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)
                         Case 4
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+4 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+6 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+4 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+4 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+6 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+4 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)
                         Case 5
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+5 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+5 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+5 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+5 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)
                         Case 6
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+6 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+15 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+20 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+15 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+6 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+6 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+15 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+20 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+15 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+6 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)
                         Case 7
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+7 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+21 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+35 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+35 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+21 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+7 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+7 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+21 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+35 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+35 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+21 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+7 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)
                         Case 8
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+8 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+28 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+56 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+70 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+56 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+28 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + (+8 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 8)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+8 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+28 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+56 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+70 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+56 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+28 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + (+8 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 8)
                         Case 9
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+9 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+36 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+84 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+126 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+126 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+84 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + (+36 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)) - (+9 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 8)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 9)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+9 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+36 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+84 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+126 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+126 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+84 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + (+36 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)) - (+9 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 8)) + kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 9)
                         Case 10
-                            dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+45 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+120 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+210 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+252 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+210 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + (+120 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)) - (+45 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 8)) + (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 9)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 10)
+                            prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.DataGridView1.Rows.Count - 1 - ig).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 1)) - (+45 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 2)) + (+120 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 3)) - (+210 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 4)) + (+252 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 5)) - (+210 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 6)) + (+120 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 7)) - (+45 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 8)) + (+10 * kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 9)) - kopiaprzedrozniocowanie.Item(kopiaprzedrozniocowanie.Count - 10)
                     End Select
 
 
                     ' - UWAGA WYKRES
                     'Tablice z prztworozniocowania Xt aby mozna bylo przesuwac daels
                     '  UWAGA!! DANE WYSWIETLANE NA WYKRESIE 
-                    kopiaprzedrozniocowanie.Add(dodaj_gdy_dzienone_rozniocowane)
+                    kopiaprzedrozniocowanie.Add(prognozaBezRoznicowania)
 
                     ' Column 0 holds the undifferenced forecast. Column 1 is filled from it in the
                     ' loops below.
-                    DataGridView3.Rows(DataGridView3.Rows.Count - 1).Cells(0).Value = dodaj_gdy_dzienone_rozniocowane
+                    DataGridView3.Rows(DataGridView3.Rows.Count - 1).Cells(0).Value = prognozaBezRoznicowania
 
                 Next
 
@@ -423,11 +414,9 @@ Public Class Form3
         'zmienne pomocnicze 
 
 
-        Dim min As Double = 0
-        Dim max As Double = 0
         ' danewejsciowe must hold at least one value here, because element 0 seeds min and max.
-        min = danewejsciowe(0)
-        max = danewejsciowe(0)
+        Dim min As Double = danewejsciowe(0)
+        Dim max As Double = danewejsciowe(0)
 
         'wyznaczenie max i min dla osi y. i wyzerowanie 
 
@@ -444,11 +433,8 @@ Public Class Form3
 
         ' These are provisional limits from the window alone. Later blocks widen min and max and
         ' set the axis again.
-        Wykres.ChartAreas(0).AxisY.Minimum = Val(min)
-        Wykres.ChartAreas(0).AxisY.Maximum = Val(max)
-
-
-        Dim kt As Integer = 0
+        Wykres.ChartAreas(0).AxisY.Minimum = min
+        Wykres.ChartAreas(0).AxisY.Maximum = max
 
 
         ' Value labels and square markers are shown only when the window has at most 23 points,
@@ -477,8 +463,6 @@ Public Class Form3
             'NOWY WYKRES
             Wykres.Series(1).Points.AddXY(i, danewejsciowe(i))
         Next
-
-        kt = 0
         If low1.Count > 0 Then
 
             Wykres.Series(2).Name = "danewejsciowe giełdowe"
@@ -530,14 +514,13 @@ Public Class Form3
             Next
 
 
-            Wykres.ChartAreas(0).AxisY.Minimum = Val(min)
-            Wykres.ChartAreas(0).AxisY.Maximum = Val(max)
+            Wykres.ChartAreas(0).AxisY.Minimum = min
+            Wykres.ChartAreas(0).AxisY.Maximum = max
 
 
             For i = 0 To danewejsciowe.Count - 1
                 Wykres.Series(2).Points.AddXY(i, high1(i), low1(i), open1(i), close1(i))
             Next
-            kt = 1
 
         Else
             Wykres.Series(2).IsVisibleInLegend = False
@@ -584,10 +567,6 @@ Public Class Form3
                 'tak tylko najlatwiej bo to i tak niedokladne  przybliezenie 
             Next
 
-
-            Dim predpoprzedni As Double = 0
-            Dim bladpoprz As Double = 0
-
             Dim poziom As Integer = 0
             ' i - danewejsciowe.Count maps x back to forecast rows 0, 1 and so on in
             ' DataGridView3.
@@ -596,12 +575,12 @@ Public Class Form3
                 Wykres.Series(3).Points.AddXY(i, DataGridView3.Rows(i - danewejsciowe.Count).Cells(0).Value)
                 'BLAD POWSTAJE NA BAZIE PROGNOZY 
 
-                Dim bledsSS As Double = DataGridView3.Rows(i - danewejsciowe.Count).Cells(0).Value
+                Dim prognoza As Double = DataGridView3.Rows(i - danewejsciowe.Count).Cells(0).Value
                 ' The band's half-width grows by one rmse for each step ahead: rmse times (poziom
                 ' + 1). With rmse 2, the first three forecasts get bands of plus or minus 2, 4 and
                 ' 6.
-                Dim plus As Double = bledsSS + (rmse + rmse * poziom)
-                Dim minus As Double = bledsSS - (rmse + rmse * poziom)
+                Dim plus As Double = prognoza + (rmse + rmse * poziom)
+                Dim minus As Double = prognoza - (rmse + rmse * poziom)
                 poziom = poziom + 1
 
                 Wykres.Series(0).Points.AddXY(i, minus, plus)
@@ -627,8 +606,8 @@ Public Class Form3
                 End If
             Next
 
-            Wykres.ChartAreas(0).AxisY.Minimum = Val(min)
-            Wykres.ChartAreas(0).AxisY.Maximum = Val(max)
+            Wykres.ChartAreas(0).AxisY.Minimum = min
+            Wykres.ChartAreas(0).AxisY.Maximum = max
         End If
 
         ' ValueChanged does nothing until the first chart is drawn. This also keeps it from
@@ -707,34 +686,34 @@ Public Class Form3
                     For im As Integer = NumericUpDown1.Value - 1 To 0 Step -1
                         'dodajemy teraz wstecz do rozniocowania 
 
-                        Dim dodaj_gdy_dzienone_rozniocowane As Double = 0
+                        Dim prognozaBezRoznicowania As Double = 0
                         Select Case Form1.PoziomZroznicowania
                             Case 1
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)
                             Case 2
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+2 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+2 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)
                             Case 3
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+3 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)
                             Case 4
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+4 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)
                             Case 5
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+5 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)
                             Case 6
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+20 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+20 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+15 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+6 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)
                             Case 7
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+35 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+21 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+7 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)
                             Case 8
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+70 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+70 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+56 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+28 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+8 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)
                             Case 9
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+126 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+84 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+36 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+9 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)
                             Case 10
-                                dodaj_gdy_dzienone_rozniocowane = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+252 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 11 - im)
+                                prognozaBezRoznicowania = Form1.DataGridView1.Rows(Form1.dane.Count - 1 - im).Cells(Form1.mojalista(DataGridView1.CurrentRow.Index).Item3).Value + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 2 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 3 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 4 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 5 - im)) + (+252 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 6 - im)) - (+210 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 7 - im)) + (+120 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 8 - im)) - (+45 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 9 - im)) + (+10 * Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 10 - im)) - Form1.danePrzedRozniocowaniem(Form1.danePrzedRozniocowaniem.Count - 11 - im)
                         End Select
 
 
                         ' Entries are again added oldest first, so bladwejsciowy stays
                         ' index-aligned with danewejsciowe for the chart.
-                        bladwejsciowy.Add(dodaj_gdy_dzienone_rozniocowane)
+                        bladwejsciowy.Add(prognozaBezRoznicowania)
 
                     Next
 
