@@ -1,4 +1,4 @@
-''' <summary>J13: Form3's analysis of an average's forecasts.</summary>
+''' <summary>Form3's analysis of an average's forecasts.</summary>
 Public Class AnalysisTests
     Private Shared ReadOnly Series As String() = {"10", "12", "11", "13", "15", "14", "16", "18", "17", "19", "21", "20"}
 

@@ -1,4 +1,4 @@
-''' <summary>J6, J7, J10 to J12: the main window's range, averages, transforms and forecast steps.</summary>
+''' <summary>The main window's range, averages, transforms and forecast steps.</summary>
 Public Class Form1Tests
 
     <Fact>

@@ -1,6 +1,6 @@
 Imports System.IO
 
-''' <summary>J2 to J5: loading, dropping, pasting and copying a series.</summary>
+''' <summary>Loading, dropping, pasting and copying a series.</summary>
 Public Class LoadingTests
     Private Shared ReadOnly Quotes As String() = {
         "2024.01.02,00:00,1.1000,1.1050,1.0950,1.1020,1200",

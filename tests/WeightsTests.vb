@@ -1,4 +1,4 @@
-''' <summary>J8 and J9: weighted averages set in Form2, and the search for optimal weights.</summary>
+''' <summary>Weighted averages set in Form2, and the search for optimal weights.</summary>
 Public Class WeightsTests
 
     ''' <summary>Opens Form2 from "Średnią ważoną", answering its prompt for k.</summary>
