@@ -46,8 +46,8 @@ Public Class Form1
 
             With OpenFileDialog1
                 If .ShowDialog() = DialogResult.OK Then
-                    ' pierwszeWczytanie is True only before the first load. Later loads also reset the
-                    ' track bars and rebuild the grid from scratch.
+                    ' pierwszeWczytanie is True only before the first load. Later loads also reset
+                    ' the track bars and rebuild the grid from scratch.
                     If pierwszeWczytanie = False Then
                         mojalista.Clear()
                         dane.Clear()
