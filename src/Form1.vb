@@ -667,7 +667,7 @@ Public Class Form1
                 Dim fileContents As String = My.Computer.FileSystem.ReadAllText(strData(0))
 
                 Dim words As String() = fileContents.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
-                dane.Clear()
+                WyczyscDane()
                 DataGridView1.Rows.Clear()
                 ' Only the first line decides the format, and a colon sends the whole text to
                 ' TworzTabele_MT4ZTekstu.
@@ -707,7 +707,7 @@ Public Class Form1
                 Dim str As String = e.Data.GetData("Text").ToString()
 
                 Dim words As String() = str.Split(New String() {Environment.NewLine}, StringSplitOptions.None)
-                dane.Clear()
+                WyczyscDane()
                 DataGridView1.Rows.Clear()
                 If words(0).Contains(":") Then
                     TworzTabele_MT4ZTekstu(words)
@@ -791,7 +791,7 @@ Public Class Form1
                                 words = clipboardtext.Split(New String() {separator}, StringSplitOptions.None)
                             End If
 
-                            dane.Clear()
+                            WyczyscDane()
                             DataGridView1.Rows.Clear()
                             If words(0).Contains(":") Then
                                 TworzTabele_MT4ZTekstu(words)
@@ -951,7 +951,7 @@ Public Class Form1
                         words = clipboardtext.Split(New String() {separator}, StringSplitOptions.None)
                     End If
 
-                    dane.Clear()
+                    WyczyscDane()
                     DataGridView1.Rows.Clear()
                     If words(0).Contains(":") Then
                         TworzTabele_MT4ZTekstu(words)

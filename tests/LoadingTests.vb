@@ -56,10 +56,11 @@ Public Class LoadingTests
                 Assert.Equal(4, main.Wykres.Series(1).Points(0).YValues.Length)
                 Assert.True(main.GroupBox1.Enabled)
 
-                Dim file As New DataObject(DataFormats.FileDrop, {DataFile("5", "6,5", "8")})
-                Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(file, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
-                Assert.Equal({5, 6.5, 8}, main.dane)
-                Assert.Equal({5, 6.5, 8}, Column(main.DataGridView1, 1))
+                Dim file As New DataObject(DataFormats.FileDrop, {DataFile("5", "6,5", "8", "9")})
+                Assert.Empty(Answering(Sub() Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(file, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))))
+                Assert.Equal({5, 6.5, 8, 9}, main.dane)
+                Assert.Equal({5, 6.5, 8, 9}, Column(main.DataGridView1, 1))
+                Assert.Equal(1, main.Wykres.Series.Count)
 
                 Dim lastWithoutNewLine As New DataObject(DataFormats.Text, "1" & Environment.NewLine & "2")
                 Raise(main.DataGridView1, "OnDragDrop", New DragEventArgs(lastWithoutNewLine, 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy))
@@ -73,13 +74,19 @@ Public Class LoadingTests
     <Fact>
     Sub ValuesArePastedAndTheSelectionCopied()
         Run(Sub(main)
-                Clipboard.SetText("3" & Environment.NewLine & "4,5" & Environment.NewLine & "6" & Environment.NewLine)
+                Clipboard.SetText(String.Join(Environment.NewLine, Quotes))
                 Dim rightClick As New MouseEventArgs(MouseButtons.Right, 1, 20, 20, 0)
+                Raise(main.DataGridView1, "OnMouseUp", rightClick)
+                Answering(AddressOf MenuItem("Wklej").PerformClick, "")
+                Assert.Equal(2, main.Wykres.Series.Count)
+
+                Clipboard.SetText("3" & Environment.NewLine & "4,5" & Environment.NewLine & "6" & Environment.NewLine & "7,5" & Environment.NewLine)
                 Raise(main.DataGridView1, "OnMouseUp", rightClick)
                 Dim prompts = Answering(AddressOf MenuItem("Wklej").PerformClick, "")
                 Assert.Single(prompts)
-                Assert.Equal({3, 4.5, 6}, main.dane)
-                Assert.Equal({3, 4.5, 6}, Column(main.DataGridView1, 1))
+                Assert.Equal({3, 4.5, 6, 7.5}, main.dane)
+                Assert.Equal({3, 4.5, 6, 7.5}, Column(main.DataGridView1, 1))
+                Assert.Equal(1, main.Wykres.Series.Count)
 
                 main.DataGridView1.ClearSelection()
                 main.DataGridView1.Rows(1).Cells(1).Selected = True
